@@ -3,13 +3,47 @@ Imports System.Windows.Forms
 Partial Public Class Procedura_guidata
     Inherits System.Windows.Forms.Form
 
+    ' Automatic search: the plan, one "baudIndex,parity,first-last" entry per range of addresses,
+    ' the first the meter's factory setting, and where the search stands.
+    Dim ra_values() As String = {"6,0,1-247"}
+    Dim ricautComs() As String
+    Dim ricautIndCom, ra_index, ra_addr, ra_addr_max, ra_tent, ra_total As Integer
+    Dim ra_newAddr As Boolean
+    Dim ricautAddr, ricautBaud, ricautParity As Integer
+
+    ' Features of the connected meter, from register 60.
+    Dim ability As Integer
+    Dim flag_integral, display_tot As Boolean
+
+    ''' <summary>
+    ''' The filter level can be set only while the filter is on.
+    ''' </summary>
+    Private Sub setStato4() Handles cmbFiltro.SelectedIndexChanged
+        If cmbFiltro.SelectedIndex = 0 Then
+            GroupBox23.Enabled = False
+        Else
+            GroupBox23.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Showing the total is offered only for the operating modes that have one (0 and 2).
+    ''' </summary>
+    Private Sub setStato8() Handles cmbFunz.SelectedIndexChanged
+        If cmbFunz.SelectedIndex = 0 Or cmbFunz.SelectedIndex = 2 Then
+            GroupBox9.Enabled = True
+        Else
+            GroupBox9.Enabled = False
+        End If
+    End Sub
+
 
 #Region " dgbox uscita "
     ''' <summary>
     ''' Alarm 2 is treated as off when index 0 is selected, so its four setting groups are greyed
     ''' out.
     ''' </summary>
-    Private Sub setStato11()
+    Private Sub setStato11() Handles cmbAllarme2on.SelectedIndexChanged
         If cmbAllarme2on.SelectedIndex = 0 Then
             gboxAl2_1.Enabled = False
             gboxAl2_2.Enabled = False
@@ -124,7 +158,7 @@ Partial Public Class Procedura_guidata
     ''' This mirrors setStato11, but for the analogue output's low and high scale points. It also
     ''' fixes the output electrical range.
     ''' </summary>
-    Private Sub setStato12()
+    Private Sub setStato12() Handles cmbUscitaOn.SelectedIndexChanged
         ' setta estremi analogico
         If cmbUscitaOn.SelectedIndex = 0 Then
             gboxUscita1.Enabled = False

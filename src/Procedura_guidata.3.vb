@@ -73,6 +73,36 @@ Partial Public Class Procedura_guidata
     End Sub
 
 
+    ''' <summary>
+    ''' An edited output range is what a send or a save then takes.
+    ''' </summary>
+    Private Sub numLO_T_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles numLO_T.ValueChanged
+        newLO_T_S311A = numLO_T.Value
+    End Sub
+
+    Private Sub numHI_T_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles numHI_T.ValueChanged
+        newHI_T_S311A = numHI_T.Value
+    End Sub
+
+    ''' <summary>
+    ''' The decimals preview and the totaliser units and increments are computed from Hi_D.
+    ''' </summary>
+    Private Sub Hi_D_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Hi_D.ValueChanged
+        txtExDp.Text = exampleDP(DP.Value)
+        cmbScaleUnit_SelectedIndexChanged(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' The meter's Modbus settings apply only with its Modbus on.
+    ''' </summary>
+    Private Sub cmbMBon_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbMBon.SelectedIndexChanged
+        If cmbMBon.SelectedIndex = 0 Then
+            gboxModbus.Enabled = False
+        Else
+            gboxModbus.Enabled = True
+        End If
+    End Sub
+
     Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub

@@ -73,9 +73,9 @@ Partial Public Class Procedura_guidata
             setLimits()
             cmbTempUnit.SelectedIndex = modData(0) Mod &H100
 
-            ' Integer division by 100 drops the last two digits, so 2050 shows as 20.
-            Lo_E.Value = modData(2) \ 100
-            Hi_E.Value = modData(1) \ 100
+            ' Registers hold the value x100, so 2050 shows as 20.50.
+            Lo_E.Value = modData(2) / 100
+            Hi_E.Value = modData(1) / 100
 
             pBar2.Value = 20
 
@@ -380,7 +380,7 @@ Partial Public Class Procedura_guidata
 
 #Region "metodi di dratefen"
 
-    Private Sub cmbTempRis_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTempRis.SelectedIndexChanged
+    Private Sub cmbTempRis_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTempRis.SelectedIndexChanged, cmbTempUnit.SelectedIndexChanged
         updateTempRis()
     End Sub
     Private Sub updateTempRis()
@@ -401,6 +401,40 @@ Partial Public Class Procedura_guidata
             End If
             If Inpt_type.SelectedIndex > 2 Then DP.Value = 1
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The live test: reads the measurement, the total and the output value (registers 32-37)
+    ''' with the connection's settings and closes the port again, as the other readers do.
+    ''' </summary>
+    Private Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer4.Tick
+        Try
+            If mCom.Serial_isOpen Then mCom.Serial_Close()
+            Dim baud As String = cmbModbusBaud.Items(cmbModbusBaud.SelectedIndex)
+            baud = baud.Substring(0, baud.IndexOf(" "))
+            Dim par() As Parity = {Parity.None, Parity.Even, Parity.Odd}
+            mCom.Serial_Open(cmbModbusCom.Items(cmbModbusCom.SelectedIndex), baud, par(cmbModbusParity.SelectedIndex), 8, StopBits.One, 300, Handshake.None)
+            mRtu.Modbus_setSerial(mCom)
+            mRtu.nRetry = 1
+            mRtu.Address = numModbusAddr.Value
+            mRtu.Timeout = 300
+            Dim v() As Integer = mRtu.Read_Holding_Registers(32, 6)
+            mCom.Serial_Close()
+            If v.Length = 0 Then Return
+            txtMisuraIstantanea.Text = getFloat(v, 0).ToString("F" & DP.Value)
+            txtMisuraTot.Text = getFloat(v, 2).ToString("F" & DP_T.Value)
+            Dim uscita As Single = getFloat(v, 4)
+            txtUscitaValore.Text = uscita.ToString("F1")
+            txtUscitaUnitaMisura.Text = txtUscitaMax.Text
+            ' The output as a share of its range; an output type with no range shows 0.
+            If numUscitaMax.Value > numUscitaMin.Value Then
+                pbarUscita.Value = Math.Max(0, Math.Min(100, (uscita - numUscitaMin.Value) * 100 / (numUscitaMax.Value - numUscitaMin.Value)))
+            Else
+                pbarUscita.Value = 0
+            End If
+        Catch ex As Exception
+            If mCom.Serial_isOpen Then mCom.Serial_Close()
+        End Try
     End Sub
 
     Private Sub DP_T_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DP_T.ValueChanged

@@ -102,7 +102,7 @@ Partial Public Class Procedura_guidata
         End Try
     End Sub
 
-    Private Sub showHelp()
+    Private Sub showHelp() Handles Me.HelpRequested
         Dim hpath As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Application.ExecutablePath), My.Resources.HelpFile)
         Dim str As String
         Try

@@ -19,6 +19,24 @@ Partial Public Class Procedura_guidata
 
     Dim mCom As clsSeriale
 
+    Public Sub New()
+        InitializeComponent()
+        mCom = New clsSeriale()
+        mRtu = New clsModbus()
+        ' Section and key names of a configuration file.
+        sezMain = "S311A"
+        keyModel = "MODEL" : keyNcifre = "DIGITS" : keyDisplayTot = "SHOW TOTAL"
+        keyMBon = "MODBUS" : keyMBaddr = "MODBUS ADDRESS" : keyMBbaud = "MODBUS BAUD" : keyMBparity = "MODBUS PARITY" : keyMBdelay = "MODBUS DELAY"
+        keyOutputOn = "OUTPUT" : keyOutputType = "OUTPUT TYPE" : keyOutputLow = "OUTPUT LOW" : keyOutputHigh = "OUTPUT HIGH"
+        keyOutputLo_T = "OUTPUT DISPLAY LOW" : keyOutputHi_T = "OUTPUT DISPLAY HIGH"
+        keyAlarm1On = "ALARM1" : keyAlarm1Mode = "ALARM1 ACTION" : keyAlarm1Th = "ALARM1 THRESHOLD" : keyAlarm1Hy = "ALARM1 HYSTERESIS" : keyAlarm1Rele = "ALARM1 RELAY"
+        keyAlarm2On = "ALARM2" : keyAlarm2Mode = "ALARM2 ACTION" : keyAlarm2Th = "ALARM2 THRESHOLD" : keyAlarm2Hy = "ALARM2 HYSTERESIS" : keyAlarm2Rele = "ALARM2 RELAY"
+        keyTotDP = "TOTAL DP" : keyTotScale = "TOTAL UNIT" : keyTotValint = "TOTAL INCREMENT" : keyOperatingMode = "OPERATING MODE" : keyTotReset = "TOTAL RESET"
+        keyContrast = "CONTRAST" : keyMenuPassword = "MENU PASSWORD" : keyTempBurn = "SENSOR FAULT" : keyTempUnit = "TEMPERATURE UNIT" : keyTempTenth = "TEMPERATURE RESOLUTION"
+        keyFilterOn = "FILTER" : keyFilterValue = "FILTER LEVEL"
+        keyMisDP = "DP" : keyMisLoE = "LO_E" : keyMisLoD = "LO_D" : keyMisHiE = "HI_E" : keyMisHiD = "HI_D" : keyMisScale = "MEASURING UNIT" : keyMisInput = "INPUT TYPE"
+    End Sub
+
     ''' <summary>
     ''' Section and key names in the INI file. Renaming them leaves values already saved under the
     ''' old names unread.
@@ -118,7 +136,10 @@ Partial Public Class Procedura_guidata
     Dim offline As Boolean
 
     Dim fw As Integer
-    Private Sub Procedura_guidata_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Procedura_guidata_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        cult = clsINI.INI_LEGGI(inifile, sezGenerale, keyLang, "en")
+        Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo(cult)
+        Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.CreateSpecificCulture(cult)
 
         ' Every tab page is moved out of the control into tabs(). Index 0 is always removed, so
         ' tabs(i) keeps the original page i. From here on stato is an index into tabs(), and only
@@ -290,7 +311,7 @@ Partial Public Class Procedura_guidata
     End Function
 
 
-    Private Sub Filter_level_Scroll(sender As Object, e As System.EventArgs)
+    Private Sub Filter_level_Scroll(sender As Object, e As System.EventArgs) Handles Filter_level.Scroll
 
 
         setContrasto()
@@ -305,7 +326,7 @@ Partial Public Class Procedura_guidata
 
     End Sub
 
-    Private Sub Procedura_guidata_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Procedura_guidata_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         If mCom.Serial_isOpen Then mCom.Serial_Close()
 
@@ -754,7 +775,7 @@ Partial Public Class Procedura_guidata
     End Function
 
 
-    Private Sub setStato10()
+    Private Sub setStato10() Handles cmbAllarmeOn1.SelectedIndexChanged
 
         ' The four alarm group boxes are enabled only when cmbAllarmeOn1 is not at index 0.
         If Me.cmbAllarmeOn1.SelectedIndex = 0 Then

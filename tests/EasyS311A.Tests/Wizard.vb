@@ -1,0 +1,130 @@
+''' <summary>
+''' The wizard on a UI thread of its own, with a settings file of its own, acted on from the test
+''' as a user would: clicks, choices and answers to the dialogs it shows.
+''' </summary>
+Public Class Wizard
+    Implements IDisposable
+
+    Public Form As Procedura_guidata
+    Public ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "easys311a-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly uiThread As Threading.Thread
+
+    Public ReadOnly Property Ini As String
+        Get
+            Return IO.Path.Combine(Folder, "EasyS311A.ini")
+        End Get
+    End Property
+
+    Public Sub New(Optional ini As String = Nothing)
+        ' The program looks for its default files next to its executable, here the test host.
+        Dim bin = AppDomain.CurrentDomain.BaseDirectory
+        Procedura_guidata.defaultINI4 = IO.Path.Combine(bin, "default.s311a4")
+        Procedura_guidata.defaultINI6 = IO.Path.Combine(bin, "default.s311a6")
+        Procedura_guidata.defaultINI8 = IO.Path.Combine(bin, "default.s311a8")
+        Procedura_guidata.defaultINI11 = IO.Path.Combine(bin, "default.s311a11")
+        IO.Directory.CreateDirectory(Folder)
+        IO.File.Copy(If(ini, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EasyS311A.ini")), Me.Ini)
+        Dim shown As New Threading.ManualResetEvent(False)
+        uiThread = New Threading.Thread(Sub()
+                                      Form = New Procedura_guidata With {.inifile = Me.Ini}
+                                      AddHandler Form.Shown, Sub() shown.Set()
+                                      Application.Run(Form)
+                                  End Sub)
+        uiThread.SetApartmentState(Threading.ApartmentState.STA)
+        uiThread.Start()
+        Assert.True(shown.WaitOne(30000), "the wizard did not open")
+    End Sub
+
+    Public Function UI(Of T)(f As Func(Of T)) As T
+        Return CType(Form.Invoke(f), T)
+    End Function
+
+    Public Sub Act(a As Action)
+        Form.Invoke(a)
+    End Sub
+
+    ''' <summary>Clicks as a user does, the button taking the focus; the test goes on while the
+    ''' click runs.</summary>
+    Public Sub Click(b As Button)
+        Form.BeginInvoke(New Action(Sub() Press(b)))
+    End Sub
+
+    ''' <summary>Clicks and waits for the click to end.</summary>
+    Public Sub Press(b As Button)
+        Act(Sub()
+                b.Focus()
+                b.PerformClick()
+            End Sub)
+    End Sub
+
+    Public Sub Avanti(Optional times As Integer = 1)
+        For i As Integer = 1 To times
+            Press(Form.btnAvanti)
+        Next
+    End Sub
+
+    Public Sub Indietro(Optional times As Integer = 1)
+        For i As Integer = 1 To times
+            Press(Form.btnIndietro)
+        Next
+    End Sub
+
+    Public ReadOnly Property Page As TabPage
+        Get
+            Return UI(Function() Form.TabControl1.TabPages(0))
+        End Get
+    End Property
+
+    ''' <summary>Waits for a dialog of type T over the wizard.</summary>
+    Public Function Dialog(Of T As Form)(Optional seconds As Integer = 60) As T
+        Dim limit = Date.Now.AddSeconds(seconds)
+        Do
+            Dim d = UI(Function() Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible))
+            If d IsNot Nothing Then Return d
+            Threading.Thread.Sleep(50)
+        Loop While Date.Now < limit
+        Throw New TimeoutException("no " & GetType(T).Name)
+    End Function
+
+    ''' <summary>Waits for the next message, answers it and returns its text.</summary>
+    Public Function Message(Optional answer As DialogResult = DialogResult.OK, Optional seconds As Integer = 60) As String
+        Dim d = Dialog(Of frmVisualizzaMessaggio)(seconds)
+        Dim text = UI(Function() d.txtMessaggio.Text)
+        Act(AddressOf If(answer = DialogResult.OK, d.btnOK, d.btnAnnulla).PerformClick)
+        UI(Function() Application.OpenForms.Count)
+        Return text
+    End Function
+
+    ''' <summary>Waits until the page shown is p.</summary>
+    Public Sub WaitPage(p As TabPage, Optional seconds As Integer = 60)
+        Dim limit = Date.Now.AddSeconds(seconds)
+        While Page IsNot p
+            Assert.True(Date.Now < limit, "page " & p.Name & " not reached, " & Page.Name & " shown")
+            Threading.Thread.Sleep(50)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Manual connection to the stand-in meter at addr, from the start page or, with fromStart
+    ''' False, on the manual connection page; returns the message it gives.
+    ''' </summary>
+    Public Function Connect(addr As Integer, Optional fromStart As Boolean = True) As String
+        If fromStart Then
+            Avanti()
+            Press(Form.btnRicercaMan)
+        End If
+        Act(Sub()
+                Form.cmbModbusCom.SelectedItem = Meter.Line
+                Form.numModbusAddr.Value = addr
+            End Sub)
+        Click(Form.btnAvanti)
+        Return Message()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form.BeginInvoke(New Action(AddressOf Form.Close))
+        uiThread.Join(30000)
+        IO.Directory.Delete(Folder, True)
+    End Sub
+
+End Class
