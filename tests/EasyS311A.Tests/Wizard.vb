@@ -87,13 +87,41 @@ Public Class Wizard
     End Function
 
     ''' <summary>Waits for the next message, answers it and returns its text.</summary>
-    Public Function Message(Optional answer As DialogResult = DialogResult.OK, Optional seconds As Integer = 60) As String
+    Public Function Message(Optional choice As DialogResult = DialogResult.OK, Optional seconds As Integer = 60) As String
         Dim d = Dialog(Of frmVisualizzaMessaggio)(seconds)
         Dim text = UI(Function() d.txtMessaggio.Text)
-        Act(AddressOf If(answer = DialogResult.OK, d.btnOK, d.btnAnnulla).PerformClick)
-        UI(Function() Application.OpenForms.Count)
+        Answer(d, If(choice = DialogResult.OK, d.btnOK, d.btnAnnulla))
         Return text
     End Function
+
+    ''' <summary>Waits for the file dialog, types path as its file name and accepts it.</summary>
+    Public Sub ChooseFile(path As String)
+        Dim d = Dialog(Of Form)()
+        While d Is Form
+            Threading.Thread.Sleep(50)
+            d = UI(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso f IsNot Form))
+        End While
+        Act(Sub() d.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path)
+        Answer(d, CType(d.AcceptButton, Button))
+    End Sub
+
+    ''' <summary>Clicks b on the dialog d and waits until d is gone, so that what the test does
+    ''' next comes after the wizard's own work on the answer.</summary>
+    Public Sub Answer(d As Form, b As Button)
+        Act(AddressOf b.PerformClick)
+        While UI(Function() d.Visible)
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Starts offline with the model of cmbOffline's index and opens a new configuration.</summary>
+    Public Sub NewOffline(model As Integer)
+        Avanti()
+        Press(Form.btnOffline)
+        Act(Sub() Form.cmbOffline.SelectedIndex = model)
+        Avanti()
+        Press(Form.btnNuovaCfg)
+    End Sub
 
     ''' <summary>Waits until the page shown is p.</summary>
     Public Sub WaitPage(p As TabPage, Optional seconds As Integer = 60)
