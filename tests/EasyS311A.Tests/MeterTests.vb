@@ -5,10 +5,7 @@ Public Class MeterTests
 
     ''' <summary>Waits until the meter has printed n writes.</summary>
     Private Function Writes(m As Meter, n As Integer) As String()
-        Dim limit = Date.Now.AddSeconds(10)
-        While m.Writes.Count < n AndAlso Date.Now < limit
-            Threading.Thread.Sleep(50)
-        End While
+        Wizard.Until(Function() m.Writes.Count >= n, "fewer writes than " & n)
         Return m.Writes.ToArray()
     End Function
 
@@ -81,10 +78,7 @@ Public Class MeterTests
                   End Sub)
             w.Indietro(2)
             w.Press(w.Form.btnTestCfg)
-            Dim limit = Date.Now.AddSeconds(10)
-            While w.UI(Function() w.Form.txtMisuraIstantanea.Text) = "" AndAlso Date.Now < limit
-                Threading.Thread.Sleep(100)
-            End While
+            Wizard.Until(Function() w.UI(Function() w.Form.txtMisuraIstantanea.Text) <> "", "no live values")
             Assert.Equal({"12.25", "345.5", "5.0", "V", "50"},
                          w.UI(Function() {w.Form.txtMisuraIstantanea.Text, w.Form.txtMisuraTot.Text, w.Form.txtUscitaValore.Text,
                                           w.Form.txtUscitaUnitaMisura.Text, CStr(w.Form.pbarUscita.Value)}))

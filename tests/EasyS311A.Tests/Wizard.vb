@@ -35,18 +35,35 @@ Public Class Wizard
         Assert.True(shown.WaitOne(30000), "the wizard did not open")
     End Sub
 
+    ''' <summary>Runs f on the wizard's thread, in that thread's own culture: the test thread's
+    ''' context does not flow into it.</summary>
     Public Function UI(Of T)(f As Func(Of T)) As T
-        Return CType(Form.Invoke(f), T)
+        Using Threading.ExecutionContext.SuppressFlow()
+            Return CType(Form.Invoke(f), T)
+        End Using
     End Function
 
     Public Sub Act(a As Action)
-        Form.Invoke(a)
+        UI(Function()
+               a()
+               Return True
+           End Function)
+    End Sub
+
+    Private Sub Post(a As Action)
+        Using Threading.ExecutionContext.SuppressFlow()
+            Form.BeginInvoke(a)
+        End Using
     End Sub
 
     ''' <summary>Clicks as a user does, the button taking the focus; the test goes on while the
     ''' click runs.</summary>
     Public Sub Click(b As Button)
-        Form.BeginInvoke(New Action(Sub() Press(b)))
+        Post(Sub() Press(b))
+    End Sub
+
+    Public Sub Click(item As ToolStripMenuItem)
+        Post(AddressOf item.PerformClick)
     End Sub
 
     ''' <summary>Clicks and waits for the click to end.</summary>
@@ -75,20 +92,28 @@ Public Class Wizard
         End Get
     End Property
 
-    ''' <summary>Waits for a dialog of type T over the wizard.</summary>
-    Public Function Dialog(Of T As Form)(Optional seconds As Integer = 60) As T
-        Dim limit = Date.Now.AddSeconds(seconds)
-        Do
-            Dim d = UI(Function() Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible))
-            If d IsNot Nothing Then Return d
+    ''' <summary>Waits up to a minute for done to hold.</summary>
+    Public Shared Sub Until(done As Func(Of Boolean), what As String)
+        Dim limit = Date.Now.AddSeconds(60)
+        While Not done()
+            Assert.True(Date.Now < limit, what)
             Threading.Thread.Sleep(50)
-        Loop While Date.Now < limit
-        Throw New TimeoutException("no " & GetType(T).Name)
+        End While
+    End Sub
+
+    ''' <summary>Waits for a dialog of type T over the wizard.</summary>
+    Public Function Dialog(Of T As Form)() As T
+        Dim d As T = Nothing
+        Until(Function()
+                  d = UI(Function() Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) f.Visible AndAlso f IsNot Form))
+                  Return d IsNot Nothing
+              End Function, "no " & GetType(T).Name)
+        Return d
     End Function
 
     ''' <summary>Waits for the next message, answers it and returns its text.</summary>
-    Public Function Message(Optional choice As DialogResult = DialogResult.OK, Optional seconds As Integer = 60) As String
-        Dim d = Dialog(Of frmVisualizzaMessaggio)(seconds)
+    Public Function Message(Optional choice As DialogResult = DialogResult.OK) As String
+        Dim d = Dialog(Of frmVisualizzaMessaggio)()
         Dim text = UI(Function() d.txtMessaggio.Text)
         Answer(d, If(choice = DialogResult.OK, d.btnOK, d.btnAnnulla))
         Return text
@@ -97,10 +122,6 @@ Public Class Wizard
     ''' <summary>Waits for the file dialog, types path as its file name and accepts it.</summary>
     Public Sub ChooseFile(path As String)
         Dim d = Dialog(Of Form)()
-        While d Is Form
-            Threading.Thread.Sleep(50)
-            d = UI(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso f IsNot Form))
-        End While
         Act(Sub() d.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path)
         Answer(d, CType(d.AcceptButton, Button))
     End Sub
@@ -109,9 +130,7 @@ Public Class Wizard
     ''' next comes after the wizard's own work on the answer.</summary>
     Public Sub Answer(d As Form, b As Button)
         Act(AddressOf b.PerformClick)
-        While UI(Function() d.Visible)
-            Threading.Thread.Sleep(20)
-        End While
+        Until(Function() Not UI(Function() d.Visible), d.Text & " still open")
     End Sub
 
     ''' <summary>Starts offline with the model of cmbOffline's index and opens a new configuration.</summary>
@@ -124,12 +143,8 @@ Public Class Wizard
     End Sub
 
     ''' <summary>Waits until the page shown is p.</summary>
-    Public Sub WaitPage(p As TabPage, Optional seconds As Integer = 60)
-        Dim limit = Date.Now.AddSeconds(seconds)
-        While Page IsNot p
-            Assert.True(Date.Now < limit, "page " & p.Name & " not reached, " & Page.Name & " shown")
-            Threading.Thread.Sleep(50)
-        End While
+    Public Sub WaitPage(p As TabPage)
+        Until(Function() Page Is p, "page " & p.Name & " not reached")
     End Sub
 
     ''' <summary>
@@ -150,7 +165,7 @@ Public Class Wizard
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Form.BeginInvoke(New Action(AddressOf Form.Close))
+        Post(AddressOf Form.Close)
         uiThread.Join(30000)
         IO.Directory.Delete(Folder, True)
     End Sub
