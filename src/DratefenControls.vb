@@ -25,3 +25,17 @@ End Class
 Public Class DratefenTrackBar
     Inherits TrackBar
 End Class
+
+''' <summary>
+''' The framework's NumericUpDown. Under Mono, UpdateEditText leaves ChangingText set when the text
+''' it writes is the one already shown, so the next value typed in counts as the program's own and
+''' is lost; it is cleared here, as the framework does on Windows.
+''' </summary>
+Public Class DratefenNumericUpDown
+    Inherits NumericUpDown
+
+    Protected Overrides Sub UpdateEditText()
+        MyBase.UpdateEditText()
+        ChangingText = False
+    End Sub
+End Class

@@ -156,9 +156,11 @@ Public Class Wizard
             Avanti()
             Press(Form.btnRicercaMan)
         End If
+        ' The address is typed, as a user does.
         Act(Sub()
                 Form.cmbModbusCom.SelectedItem = Meter.Line
-                Form.numModbusAddr.Value = addr
+                Form.numModbusAddr.Focus()
+                Form.numModbusAddr.Text = addr.ToString()
             End Sub)
         Click(Form.btnAvanti)
         Return Message()
