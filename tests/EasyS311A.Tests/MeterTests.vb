@@ -28,10 +28,7 @@ Public Class MeterTests
                           "write 20 0 1000 0 100", "write 24 0 1000 0 0", "write 28 0 9999", "write 63 171",
                           "write 60 32774", "write 63 49568"}, Writes(m, 10))
             w.Avanti()
-            w.Press(w.Form.btnModCfg)
-            w.Click(w.Form.btnLoadS311A)
-            Assert.Equal(My.Resources.ReadOk, w.Message())
-            w.WaitPage(w.Form.TabPage29)
+            Assert.Equal(My.Resources.ReadOk, w.ReadMeter())
             Assert.Equal({4.5D, 250D, 100D}, w.UI(Function() {w.Form.Lo_E.Value, w.Form.numAllarme1Soglia.Value, w.Form.numLO_T.Value}))
         End Using
     End Sub
@@ -41,10 +38,7 @@ Public Class MeterTests
         Dim m As New Meter("--address 2 --digits 8")
         Using w As New Wizard()
             w.Connect(2)
-            w.Press(w.Form.btnModCfg)
-            w.Click(w.Form.btnLoadS311A)
-            Assert.Equal(My.Resources.ReadOk, w.Message())
-            w.WaitPage(w.Form.TabPage29)
+            Assert.Equal(My.Resources.ReadOk, w.ReadMeter())
             Assert.Equal({1D, 4D, 20D, 1000D, 1000D, 10D, 2D, 6D},
                          w.UI(Function() {CDec(w.Form.Inpt_type.SelectedIndex), w.Form.Lo_E.Value, w.Form.Hi_E.Value, w.Form.Hi_D.Value,
                                           w.Form.numHI_T.Value, CDec(w.Form.Filter_level.Value), w.Form.numMBaddr.Value, CDec(w.Form.cmbMBbaud.SelectedIndex)}))
@@ -68,10 +62,7 @@ Public Class MeterTests
     Public Sub LiveTestShowsTheMeterValuesUntilLeft()
         Using m As New Meter("--measure 12.25 --total 345.5 --output 5"), w As New Wizard()
             w.Connect(1)
-            w.Press(w.Form.btnModCfg)
-            w.Click(w.Form.btnLoadS311A)
-            w.Message()
-            w.WaitPage(w.Form.TabPage29)
+            Assert.Equal(My.Resources.ReadOk, w.ReadMeter())
             w.Act(Sub()
                       w.Form.DP.Value = 2
                       w.Form.DP_T.Value = 1

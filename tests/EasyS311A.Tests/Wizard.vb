@@ -166,6 +166,18 @@ Public Class Wizard
         Return Message()
     End Function
 
+    ''' <summary>
+    ''' From the menu page, reads the configuration from the meter; returns the message it gives,
+    ''' once page 17 shows after a read that worked.
+    ''' </summary>
+    Public Function ReadMeter() As String
+        Press(Form.btnModCfg)
+        Click(Form.btnLoadS311A)
+        Dim text = Message()
+        If text = My.Resources.ReadOk Then WaitPage(Form.TabPage29)
+        Return text
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Post(AddressOf Form.Close)
         uiThread.Join(30000)
