@@ -4,8 +4,10 @@
 It makes the serial line with socat, a pty pair whose program end is linked to a name that
 Mono's SerialPort.GetPortNames() lists (/dev/ttyUSB9 unless --line says otherwise), and answers
 Modbus RTU functions 03 and 16 on the other end with Debian's python3-pymodbus, only at its own
-address. It holds the registers the program reads and writes, and prints each write it gets as
-"write <first register> <values>". Run it with /usr/bin/python3; stop it with Ctrl+C or SIGTERM.
+address. A pty carries no parity bit, so its end of the line is opened without parity whatever
+--parity says; --parity only fills register 30. It holds the registers the program reads and
+writes, and prints each write it gets as "write <first register> <values>". Run it with
+/usr/bin/python3; stop it with Ctrl+C or SIGTERM.
 """
 import argparse, os, signal, struct, subprocess, sys, time
 
@@ -68,7 +70,7 @@ def main():
         print("meter at address", o.address, "on", o.line, flush=True)
         slave = ModbusSlaveContext(hr=Registers(0, regs), zero_mode=True)
         StartSerialServer(context=ModbusServerContext(slaves={o.address: slave}, single=False),
-                          framer=ModbusRtuFramer, port=device, baudrate=o.baud, parity=o.parity,
+                          framer=ModbusRtuFramer, port=device, baudrate=o.baud, parity="N",
                           ignore_missing_slaves=True)
     finally:
         socat.terminate()

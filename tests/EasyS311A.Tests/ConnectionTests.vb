@@ -31,14 +31,20 @@ Public Class ConnectionTests
             w.Avanti()
             w.Press(w.Form.btnRicercaMan)
             Assert.DoesNotContain(Meter.Line, w.UI(Function() w.Form.cmbModbusCom.Items.Cast(Of String).ToArray()))
-            Using m As New Meter("--address 3 --model 1 --fw 110")
+            Using m As New Meter("--address 3 --model 1 --fw 110 --baud 9600 --parity E")
                 ' Timer2 keeps the port list current.
                 Threading.Thread.Sleep(2500)
+                w.Act(Sub()
+                          w.Form.cmbModbusBaud.SelectedIndex = 3
+                          w.Form.cmbModbusParity.SelectedIndex = 1
+                      End Sub)
                 Assert.Equal(My.Resources.NonConnessoaS311A, w.Connect(5, False))
                 Assert.Same(w.Form.TabPage22, w.Page)
-                Assert.Equal(My.Resources.ConnessoAS311A & " : " & Meter.Line & " Addr : 3 Baud : 38400 Parity : None", w.Connect(3, False))
+                Assert.Equal(My.Resources.ConnessoAS311A & " : " & Meter.Line & " Addr : 3 Baud : 9600 Parity : Even", w.Connect(3, False))
                 w.WaitPage(w.Form.TabPage27)
                 Assert.Equal(My.Resources.StConnesso11 & "110", w.UI(Function() w.Form.txtStato.Text))
+                ' The port opens again with the same parity.
+                Assert.Equal(My.Resources.ReadOk, w.ReadMeter())
             End Using
         End Using
     End Sub
