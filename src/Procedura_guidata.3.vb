@@ -68,7 +68,7 @@ Partial Public Class Procedura_guidata
             numTotValint.Value = VALIs(0)
         Else
             cmbTotUnit.SelectedIndex = 0
-            numTotValint.Enabled = False
+            numTotValint.Enabled = True
         End If
     End Sub
 

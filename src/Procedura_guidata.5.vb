@@ -466,7 +466,7 @@ Partial Public Class Procedura_guidata
     End Function
     Private Sub cmbTotUnit_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTotUnit.SelectedIndexChanged
         If cmbTotUnit.SelectedIndex = 0 Then
-            numTotValint.Enabled = False
+            numTotValint.Enabled = True
         Else
             ' SelectedIndex - 1 maps an item to its VALIs entry, because item 0 has none.
             numTotValint.Value = VALIs(cmbTotUnit.SelectedIndex - 1)
@@ -494,7 +494,7 @@ Partial Public Class Procedura_guidata
             numTotValint.Value = VALIs(0)
         Else
             cmbTotUnit.SelectedIndex = 0
-            numTotValint.Enabled = False
+            numTotValint.Enabled = True
         End If
     End Sub
     Private Sub buildCmbTot(ByVal s As String, ByVal factor As Double)

@@ -52,8 +52,9 @@ Partial Public Class Procedura_guidata
     Private Sub checkVersione()
         Dim newversion As Version = Nothing
         Dim url As String = ""
+        Dim reader As XmlTextReader = Nothing
         Try
-            Dim reader As XmlTextReader = New XmlTextReader(INI_LEGGI(inifile, sezGenerale, keyUpdate, ""))
+            reader = New XmlTextReader(INI_LEGGI(inifile, sezGenerale, keyUpdate, ""))
             reader.DtdProcessing = DtdProcessing.Prohibit
             reader.MoveToContent()
             Dim elementName As String = ""
@@ -98,6 +99,7 @@ Partial Public Class Procedura_guidata
                 visualizzaMsg(My.Resources.versioneAggiornata)
             End If
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             visualizzaMsgErrore(My.Resources.Aggiornamento, ex)
         End Try
     End Sub

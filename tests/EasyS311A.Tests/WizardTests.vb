@@ -67,8 +67,13 @@ Public Class WizardTests
                   End Sub)
             Assert.Equal({"Unit", "l*100", "l*1000"}, w.UI(Function() w.Form.cmbTotUnit.Items.Cast(Of String).ToArray()))
             Assert.Equal(5999D, w.UI(Function() w.Form.numTotValint.Value))
+            ' The custom unit, first in the list, takes a typed increment.
+            w.Act(Sub() w.Form.cmbTotUnit.SelectedIndex = 0)
+            Assert.True(w.UI(Function() w.Form.numTotValint.Enabled))
+            w.Act(Sub() w.Form.cmbTotUnit.SelectedIndex = 1)
             w.Act(Sub() w.Form.Hi_D.Value = 0)
             Assert.Equal({"Unit"}, w.UI(Function() w.Form.cmbTotUnit.Items.Cast(Of String).ToArray()))
+            Assert.True(w.UI(Function() w.Form.numTotValint.Enabled))
             Assert.Equal("0", w.UI(Function() w.Form.txtExDp.Text))
             ' The output type fixes the output range.
             w.Act(Sub()
