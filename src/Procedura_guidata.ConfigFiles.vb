@@ -110,7 +110,7 @@ Partial Public Class Procedura_guidata
     ''' <summary>
     ''' A change of output type reapplies the step 12 state.
     ''' </summary>
-    Private Sub ComboBox32_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbUscitaTipo.SelectedIndexChanged
+    Private Sub cmbUscitaTipo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbUscitaTipo.SelectedIndexChanged
         setStato12()
     End Sub
 
@@ -175,7 +175,7 @@ Partial Public Class Procedura_guidata
                 clsINI.INI_SCRIVI(fname, sezMain, keyTotScale, encodeCmb(cmbTotUnit))
                 clsINI.INI_SCRIVI(fname, sezMain, keyTotValint, toValueStr(numTotValint.Value))
                 clsINI.INI_SCRIVI(fname, sezMain, keyOperatingMode, encodeCmb(cmbFunz))
-                clsINI.INI_SCRIVI(fname, sezMain, keyContrast, toValueStr(Filter_level.Value))
+                clsINI.INI_SCRIVI(fname, sezMain, keyContrast, toValueStr(Contrast_level.Value))
                 clsINI.INI_SCRIVI(fname, sezMain, keyMenuPassword, encodeCmb(cmbPasswordOn))
                 clsINI.INI_SCRIVI(fname, sezMain, keyTempBurn, encodeCmb(cmbTempGuasto))
                 clsINI.INI_SCRIVI(fname, sezMain, keyTempUnit, encodeCmb(cmbTempUnit))
@@ -303,7 +303,7 @@ Partial Public Class Procedura_guidata
                 numTotValint.Value = fromValueStr(clsINI.INI_LEGGI(fname, sezMain, keyTotValint, ""))
 
                 decodeCmb(cmbFunz, clsINI.INI_LEGGI(fname, sezMain, keyOperatingMode, ""))
-                Filter_level.Value = fromValueStr(clsINI.INI_LEGGI(fname, sezMain, keyContrast, ""))
+                Contrast_level.Value = fromValueStr(clsINI.INI_LEGGI(fname, sezMain, keyContrast, ""))
                 decodeCmb(cmbPasswordOn, clsINI.INI_LEGGI(fname, sezMain, keyMenuPassword, ""))
                 decodeCmb(cmbTempGuasto, clsINI.INI_LEGGI(fname, sezMain, keyTempBurn, ""))
                 decodeCmb(cmbTempRis, clsINI.INI_LEGGI(fname, sezMain, keyTempTenth, ""))

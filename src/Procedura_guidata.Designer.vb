@@ -118,7 +118,7 @@ Partial Class Procedura_guidata
         Me.TabPage17 = New EasyS311A.DratefenTabPage()
         Me.GroupBox22 = New EasyS311A.DratefenGroupBox()
         Me.cmbFiltro = New System.Windows.Forms.ComboBox()
-        Me.GroupBox23 = New EasyS311A.DratefenGroupBox()
+        Me.gboxFiltro = New EasyS311A.DratefenGroupBox()
         Me.filter = New EasyS311A.DratefenTrackBar()
         Me.TabPage18 = New EasyS311A.DratefenTabPage()
         Me.GroupBox24 = New EasyS311A.DratefenGroupBox()
@@ -131,14 +131,14 @@ Partial Class Procedura_guidata
         Me.cmbTempGuasto = New System.Windows.Forms.ComboBox()
         Me.TabPage8 = New EasyS311A.DratefenTabPage()
         Me.Contrasto = New EasyS311A.DratefenGroupBox()
-        Me.Filter_level = New EasyS311A.DratefenTrackBar()
+        Me.Contrast_level = New EasyS311A.DratefenTrackBar()
         Me.Anteprima_contrasto = New System.Windows.Forms.TextBox()
         Me.GroupBox7 = New EasyS311A.DratefenGroupBox()
         Me.cmbPasswordOn = New System.Windows.Forms.ComboBox()
         Me.TabPage9 = New EasyS311A.DratefenTabPage()
         Me.GroupBox8 = New EasyS311A.DratefenGroupBox()
         Me.cmbFunz = New System.Windows.Forms.ComboBox()
-        Me.GroupBox9 = New EasyS311A.DratefenGroupBox()
+        Me.gboxVisAcc = New EasyS311A.DratefenGroupBox()
         Me.cmbVisAcc = New System.Windows.Forms.ComboBox()
         Me.TabPage10 = New EasyS311A.DratefenTabPage()
         Me.GroupBox10 = New EasyS311A.DratefenGroupBox()
@@ -266,13 +266,13 @@ Partial Class Procedura_guidata
         Me.TabPage33 = New EasyS311A.DratefenTabPage()
         Me.btnIndietro = New System.Windows.Forms.Button()
         Me.btnAvanti = New System.Windows.Forms.Button()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.btnConnessione = New System.Windows.Forms.Button()
         Me.txtStato = New System.Windows.Forms.TextBox()
-        Me.Label45 = New System.Windows.Forms.Label()
+        Me.lblVersione = New System.Windows.Forms.Label()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
-        Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
-        Me.Timer3 = New System.Windows.Forms.Timer(Me.components)
-        Me.Timer4 = New System.Windows.Forms.Timer(Me.components)
+        Me.tmrPorte = New System.Windows.Forms.Timer(Me.components)
+        Me.tmrRicercaAut = New System.Windows.Forms.Timer(Me.components)
+        Me.tmrTest = New System.Windows.Forms.Timer(Me.components)
         Me.MenuStrip1.SuspendLayout()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabControl1.SuspendLayout()
@@ -287,7 +287,7 @@ Partial Class Procedura_guidata
         Me.GroupBox21.SuspendLayout()
         Me.TabPage17.SuspendLayout()
         Me.GroupBox22.SuspendLayout()
-        Me.GroupBox23.SuspendLayout()
+        Me.gboxFiltro.SuspendLayout()
         Me.TabPage18.SuspendLayout()
         Me.GroupBox24.SuspendLayout()
         Me.GroupBox25.SuspendLayout()
@@ -298,7 +298,7 @@ Partial Class Procedura_guidata
         Me.GroupBox7.SuspendLayout()
         Me.TabPage9.SuspendLayout()
         Me.GroupBox8.SuspendLayout()
-        Me.GroupBox9.SuspendLayout()
+        Me.gboxVisAcc.SuspendLayout()
         Me.TabPage10.SuspendLayout()
         Me.GroupBox10.SuspendLayout()
         Me.GroupBox11.SuspendLayout()
@@ -347,7 +347,7 @@ Partial Class Procedura_guidata
         CType(Me.Hi_D, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DP, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.filter, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.Filter_level, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Contrast_level, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DP_T, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.numTotValint, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.numAllarme1Soglia, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -622,7 +622,7 @@ Partial Class Procedura_guidata
         'TabPage17
         '
         Me.TabPage17.Controls.Add(Me.GroupBox22)
-        Me.TabPage17.Controls.Add(Me.GroupBox23)
+        Me.TabPage17.Controls.Add(Me.gboxFiltro)
         Me.TabPage17.Location = New System.Drawing.Point(4, 22)
         Me.TabPage17.Name = "TabPage17"
         Me.TabPage17.Size = New System.Drawing.Size(450, 304)
@@ -645,13 +645,13 @@ Partial Class Procedura_guidata
         Me.cmbFiltro.Size = New System.Drawing.Size(200, 21)
         Me.cmbFiltro.TabIndex = 8
         '
-        'GroupBox23
+        'gboxFiltro
         '
-        Me.GroupBox23.Controls.Add(Me.filter)
-        Me.GroupBox23.Location = New System.Drawing.Point(12, 80)
-        Me.GroupBox23.Name = "GroupBox23"
-        Me.GroupBox23.Size = New System.Drawing.Size(420, 75)
-        Me.GroupBox23.Text = "Filter level"
+        Me.gboxFiltro.Controls.Add(Me.filter)
+        Me.gboxFiltro.Location = New System.Drawing.Point(12, 80)
+        Me.gboxFiltro.Name = "gboxFiltro"
+        Me.gboxFiltro.Size = New System.Drawing.Size(420, 75)
+        Me.gboxFiltro.Text = "Filter level"
         '
         'filter
         '
@@ -751,22 +751,22 @@ Partial Class Procedura_guidata
         '
         'Contrasto
         '
-        Me.Contrasto.Controls.Add(Me.Filter_level)
+        Me.Contrasto.Controls.Add(Me.Contrast_level)
         Me.Contrasto.Controls.Add(Me.Anteprima_contrasto)
         Me.Contrasto.Location = New System.Drawing.Point(12, 12)
         Me.Contrasto.Name = "Contrasto"
         Me.Contrasto.Size = New System.Drawing.Size(420, 80)
         Me.Contrasto.Text = "Display contrast"
         '
-        'Filter_level
+        'Contrast_level
         '
-        Me.Filter_level.Location = New System.Drawing.Point(15, 20)
-        Me.Filter_level.Maximum = 22
-        Me.Filter_level.Minimum = 0
-        Me.Filter_level.Name = "Filter_level"
-        Me.Filter_level.Size = New System.Drawing.Size(280, 45)
-        Me.Filter_level.TabIndex = 14
-        Me.Filter_level.Value = 0
+        Me.Contrast_level.Location = New System.Drawing.Point(15, 20)
+        Me.Contrast_level.Maximum = 22
+        Me.Contrast_level.Minimum = 0
+        Me.Contrast_level.Name = "Contrast_level"
+        Me.Contrast_level.Size = New System.Drawing.Size(280, 45)
+        Me.Contrast_level.TabIndex = 14
+        Me.Contrast_level.Value = 0
         '
         'Anteprima_contrasto
         '
@@ -798,7 +798,7 @@ Partial Class Procedura_guidata
         'TabPage9
         '
         Me.TabPage9.Controls.Add(Me.GroupBox8)
-        Me.TabPage9.Controls.Add(Me.GroupBox9)
+        Me.TabPage9.Controls.Add(Me.gboxVisAcc)
         Me.TabPage9.Location = New System.Drawing.Point(4, 22)
         Me.TabPage9.Name = "TabPage9"
         Me.TabPage9.Size = New System.Drawing.Size(450, 304)
@@ -821,13 +821,13 @@ Partial Class Procedura_guidata
         Me.cmbFunz.Size = New System.Drawing.Size(250, 21)
         Me.cmbFunz.TabIndex = 17
         '
-        'GroupBox9
+        'gboxVisAcc
         '
-        Me.GroupBox9.Controls.Add(Me.cmbVisAcc)
-        Me.GroupBox9.Location = New System.Drawing.Point(12, 80)
-        Me.GroupBox9.Name = "GroupBox9"
-        Me.GroupBox9.Size = New System.Drawing.Size(420, 60)
-        Me.GroupBox9.Text = "Show the total"
+        Me.gboxVisAcc.Controls.Add(Me.cmbVisAcc)
+        Me.gboxVisAcc.Location = New System.Drawing.Point(12, 80)
+        Me.gboxVisAcc.Name = "gboxVisAcc"
+        Me.gboxVisAcc.Size = New System.Drawing.Size(420, 60)
+        Me.gboxVisAcc.Text = "Show the total"
         '
         'cmbVisAcc
         '
@@ -1892,13 +1892,13 @@ Partial Class Procedura_guidata
         Me.TabPage33.Size = New System.Drawing.Size(450, 304)
         Me.TabPage33.UseVisualStyleBackColor = True
         '
-        'Button2
+        'btnConnessione
         '
-        Me.Button2.Location = New System.Drawing.Point(12, 376)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(150, 25)
-        Me.Button2.TabIndex = 77
-        Me.Button2.Text = "Connection"
+        Me.btnConnessione.Location = New System.Drawing.Point(12, 376)
+        Me.btnConnessione.Name = "btnConnessione"
+        Me.btnConnessione.Size = New System.Drawing.Size(150, 25)
+        Me.btnConnessione.TabIndex = 77
+        Me.btnConnessione.Text = "Connection"
         '
         'btnIndietro
         '
@@ -1924,35 +1924,35 @@ Partial Class Procedura_guidata
         Me.txtStato.Size = New System.Drawing.Size(450, 20)
         Me.txtStato.TabStop = False
         '
-        'Label45
+        'lblVersione
         '
-        Me.Label45.AutoSize = True
-        Me.Label45.Location = New System.Drawing.Point(560, 415)
-        Me.Label45.Name = "Label45"
-        Me.Label45.Size = New System.Drawing.Size(60, 13)
+        Me.lblVersione.AutoSize = True
+        Me.lblVersione.Location = New System.Drawing.Point(560, 415)
+        Me.lblVersione.Name = "lblVersione"
+        Me.lblVersione.Size = New System.Drawing.Size(60, 13)
         '
-        'Timer2
+        'tmrPorte
         '
-        Me.Timer2.Interval = 1000
+        Me.tmrPorte.Interval = 1000
         '
-        'Timer3
+        'tmrRicercaAut
         '
-        Me.Timer3.Interval = 10
+        Me.tmrRicercaAut.Interval = 10
         '
-        'Timer4
+        'tmrTest
         '
-        Me.Timer4.Interval = 1000
+        Me.tmrTest.Interval = 1000
         '
         'Procedura_guidata
         '
         Me.ClientSize = New System.Drawing.Size(640, 444)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.PictureBox1)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.btnConnessione)
         Me.Controls.Add(Me.btnIndietro)
         Me.Controls.Add(Me.btnAvanti)
         Me.Controls.Add(Me.txtStato)
-        Me.Controls.Add(Me.Label45)
+        Me.Controls.Add(Me.lblVersione)
         Me.Controls.Add(Me.MenuStrip1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MainMenuStrip = Me.MenuStrip1
@@ -1975,7 +1975,7 @@ Partial Class Procedura_guidata
         Me.GroupBox21.ResumeLayout(False)
         Me.TabPage17.ResumeLayout(False)
         Me.GroupBox22.ResumeLayout(False)
-        Me.GroupBox23.ResumeLayout(False)
+        Me.gboxFiltro.ResumeLayout(False)
         Me.TabPage18.ResumeLayout(False)
         Me.GroupBox24.ResumeLayout(False)
         Me.GroupBox25.ResumeLayout(False)
@@ -1986,7 +1986,7 @@ Partial Class Procedura_guidata
         Me.GroupBox7.ResumeLayout(False)
         Me.TabPage9.ResumeLayout(False)
         Me.GroupBox8.ResumeLayout(False)
-        Me.GroupBox9.ResumeLayout(False)
+        Me.gboxVisAcc.ResumeLayout(False)
         Me.TabPage10.ResumeLayout(False)
         Me.GroupBox10.ResumeLayout(False)
         Me.GroupBox11.ResumeLayout(False)
@@ -2035,7 +2035,7 @@ Partial Class Procedura_guidata
         CType(Me.Hi_D, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DP, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.filter, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.Filter_level, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Contrast_level, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DP_T, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.numTotValint, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.numAllarme1Soglia, System.ComponentModel.ISupportInitialize).EndInit()

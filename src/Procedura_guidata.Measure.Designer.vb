@@ -45,8 +45,8 @@ Partial Class Procedura_guidata
     Friend WithEvents txtUscitaValore As System.Windows.Forms.TextBox
     Friend WithEvents btnIndietro As System.Windows.Forms.Button
     Friend WithEvents btnAvanti As System.Windows.Forms.Button
-    Friend WithEvents Timer2 As System.Windows.Forms.Timer
-    Friend WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents tmrPorte As System.Windows.Forms.Timer
+    Friend WithEvents tmrRicercaAut As System.Windows.Forms.Timer
     Friend WithEvents lbl_Hi_E As System.Windows.Forms.Label
     Friend WithEvents lbl_Lo_E As System.Windows.Forms.Label
     Friend WithEvents txtAllarme1isteresi As System.Windows.Forms.TextBox

@@ -22,12 +22,12 @@ Partial Public Class Procedura_guidata
         cambiaLingua(True)
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub btnConnessione_Click(sender As Object, e As EventArgs) Handles btnConnessione.Click
         ' The timers are stopped before the jump to step 18, which also disables both navigation
         ' buttons.
-        Timer4.Stop()
-        Timer3.Stop()
-        Timer2.Stop()
+        tmrTest.Stop()
+        tmrRicercaAut.Stop()
+        tmrPorte.Stop()
         stato = 18
         btnAvanti.Enabled = False
         btnIndietro.Enabled = False

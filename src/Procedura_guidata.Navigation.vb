@@ -20,9 +20,9 @@ Partial Public Class Procedura_guidata
     ''' </summary>
     Private Sub setStato4() Handles cmbFiltro.SelectedIndexChanged
         If cmbFiltro.SelectedIndex = 0 Then
-            GroupBox23.Enabled = False
+            gboxFiltro.Enabled = False
         Else
-            GroupBox23.Enabled = True
+            gboxFiltro.Enabled = True
         End If
     End Sub
 
@@ -31,9 +31,9 @@ Partial Public Class Procedura_guidata
     ''' </summary>
     Private Sub setStato8() Handles cmbFunz.SelectedIndexChanged
         If cmbFunz.SelectedIndex = 0 Or cmbFunz.SelectedIndex = 2 Then
-            GroupBox9.Enabled = True
+            gboxVisAcc.Enabled = True
         Else
-            GroupBox9.Enabled = False
+            gboxVisAcc.Enabled = False
         End If
     End Sub
 
@@ -430,8 +430,8 @@ Partial Public Class Procedura_guidata
     End Function
 
     ''' <summary>
-    ''' Automatic search runs one probe per Timer3 tick, so the form keeps repainting and the
-    ''' progress bar moves between probes.
+    ''' Automatic search runs one probe per tmrRicercaAut tick, so the form keeps repainting and
+    ''' the progress bar moves between probes.
     ''' </summary>
     Private Sub btnRicercaAut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRicercaAut.Click
         setOffline(False)
@@ -469,7 +469,7 @@ Partial Public Class Procedura_guidata
             ' addresses give 500 probes, which is the basis for the progress percentage.
             ra_total = ricautComs.Length * ra_tot_addr
             ra_tent = 1
-            Timer3.Start()
+            tmrRicercaAut.Start()
         Else
             stato = 18
             nuovaTab()
@@ -487,12 +487,12 @@ Partial Public Class Procedura_guidata
         cmbModbusBaud.SelectedIndex = 6
 
         ' The port list is filled once at once, so the combo is not empty until the first tick.
-        Timer2_action()
-        Timer2.Start()
+        aggiornaPorte()
+        tmrPorte.Start()
         setOffline(False)
     End Sub
 
-    Private Sub Timer2_action()
+    Private Sub aggiornaPorte()
         Try
             ' If fewer ports exist now, restoring the old index throws. The exception is ignored
             ' and the list is left with no selection.
@@ -510,8 +510,8 @@ Partial Public Class Procedura_guidata
         End Try
     End Sub
 
-    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        Timer2_action()
+    Private Sub tmrPorte_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrPorte.Tick
+        aggiornaPorte()
     End Sub
 
     ''' <summary>
@@ -655,12 +655,12 @@ Partial Public Class Procedura_guidata
             btnIndietro.Enabled = True
         ElseIf stato = 20 Then
             ' The manual search page stops its port-list refresh when left.
-            Timer2.Stop()
+            tmrPorte.Stop()
             stato = 18
             btnAvanti.Enabled = False
             txtStato.Text = My.Resources.StNonConnesso
         ElseIf stato = 21 Then
-            Timer4.Stop()
+            tmrTest.Stop()
             stato = 15
             btnAvanti.Enabled = False
             btnIndietro.Enabled = True
@@ -705,10 +705,10 @@ Partial Public Class Procedura_guidata
 
     End Sub
 
-    Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
+    Private Sub tmrRicercaAut_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrRicercaAut.Tick
         ' The timer is stopped first so that a slow probe cannot overlap the next tick. It is
         ' restarted at the end only when the search goes on.
-        Timer3.Stop()
+        tmrRicercaAut.Stop()
         pBarRicercaAut.Value = (ra_tent * 100 / ra_total)
         ra_tent += 1
         Dim str As String
@@ -770,7 +770,7 @@ Partial Public Class Procedura_guidata
                 End If
                 ra_newAddr = False
             End If
-            Timer3.Start()
+            tmrRicercaAut.Start()
         End If
     End Sub
 

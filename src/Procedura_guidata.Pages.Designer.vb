@@ -7,7 +7,7 @@ Partial Class Procedura_guidata
     Friend WithEvents Label136 As System.Windows.Forms.Label
     Friend WithEvents Label135 As System.Windows.Forms.Label
     Friend WithEvents Label105 As System.Windows.Forms.Label
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents btnConnessione As System.Windows.Forms.Button
     Friend WithEvents ControllaAggiornamentoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TabPage13 As DratefenTabPage
     Friend WithEvents TabPage14 As DratefenTabPage
@@ -24,7 +24,7 @@ Partial Class Procedura_guidata
     Friend WithEvents TabPage19 As DratefenTabPage
     Friend WithEvents GroupBox22 As DratefenGroupBox
     Friend WithEvents TabPage20 As DratefenTabPage
-    Friend WithEvents GroupBox23 As DratefenGroupBox
+    Friend WithEvents gboxFiltro As DratefenGroupBox
     Friend WithEvents GroupBox24 As DratefenGroupBox
     Friend WithEvents TrackBar2 As DratefenTrackBar
     Friend WithEvents TabPage21 As DratefenTabPage
@@ -71,7 +71,7 @@ Partial Class Procedura_guidata
     Friend WithEvents GroupBox11 As DratefenGroupBox
     Friend WithEvents GroupBox10 As DratefenGroupBox
     Friend WithEvents TabPage9 As DratefenTabPage
-    Friend WithEvents GroupBox9 As DratefenGroupBox
+    Friend WithEvents gboxVisAcc As DratefenGroupBox
     Friend WithEvents GroupBox8 As DratefenGroupBox
     Friend WithEvents TabPage8 As DratefenTabPage
     Friend WithEvents GroupBox7 As DratefenGroupBox

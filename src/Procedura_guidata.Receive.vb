@@ -140,14 +140,14 @@ Partial Public Class Procedura_guidata
                 cmbUscitaTipo.SelectedIndex = modData(3) Mod 256 - 1
             End If
 
-            ' Bit 8 of register 9 selects index 1, and its low byte is the filter level.
+            ' Bit 8 of register 9 selects index 1, and its low byte is the contrast.
             If (modData(4) And &H100) <> 0 Then
                 cmbTempGuasto.SelectedIndex = 1 'Off 
             Else
                 cmbTempGuasto.SelectedIndex = 0
             End If
 
-            Filter_level.Value = modData(4) Mod &H100
+            Contrast_level.Value = modData(4) Mod &H100
 
             pBar2.Value = 40
 
@@ -351,7 +351,7 @@ Partial Public Class Procedura_guidata
     Private Sub btnSendS311A_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendS311A.Click
         If offline Then
             ' When offline and the search fails, nothing is sent; the wizard moves to state 20
-            ' with parity index 0 and baud index 6, and Timer2_action runs once before the timer
+            ' with parity index 0 and baud index 6, and aggiornaPorte runs once before the timer
             ' starts.
             If Not ricercaOffline() Then
                 stato = 20
@@ -359,8 +359,8 @@ Partial Public Class Procedura_guidata
                 btnIndietro.Enabled = True : btnAvanti.Enabled = True
                 cmbModbusParity.SelectedIndex = 0
                 cmbModbusBaud.SelectedIndex = 6
-                Timer2_action()
-                Timer2.Start()
+                aggiornaPorte()
+                tmrPorte.Start()
                 Return
             End If
         End If
@@ -407,7 +407,7 @@ Partial Public Class Procedura_guidata
     ''' The live test: reads the measurement, the total and the output value (registers 32-37)
     ''' with the connection's settings and closes the port again, as the other readers do.
     ''' </summary>
-    Private Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer4.Tick
+    Private Sub tmrTest_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrTest.Tick
         Try
             If mCom.Serial_isOpen Then mCom.Serial_Close()
             Dim baud As String = cmbModbusBaud.Items(cmbModbusBaud.SelectedIndex)
@@ -522,7 +522,7 @@ Partial Public Class Procedura_guidata
 #End Region
 
 #Region "before to Modnet"
-    Private Sub ComboBox1_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbVisAcc.SelectedIndexChanged
+    Private Sub cmbVisAcc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbVisAcc.SelectedIndexChanged
 
     End Sub
 #End Region

@@ -19,7 +19,7 @@ Partial Public Class Procedura_guidata
 
     Friend WithEvents pBar2 As System.Windows.Forms.ProgressBar
     Friend WithEvents cmbVisAcc As System.Windows.Forms.ComboBox
-    Friend WithEvents Timer4 As System.Windows.Forms.Timer
+    Friend WithEvents tmrTest As System.Windows.Forms.Timer
     Friend WithEvents filter As DratefenTrackBar
 
     Private Sub loadCfgDefFromFile()
@@ -97,7 +97,7 @@ Partial Public Class Procedura_guidata
             decodeCmb(cmbResetTot, clsINI.INI_LEGGI(fileIni, sezMain, keyTotReset, "ND,0"))
             numTotValint.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyTotValint, "0")))
             decodeCmb(cmbFunz, clsINI.INI_LEGGI(fileIni, sezMain, keyOperatingMode, "ND,0"))
-            Filter_level.Value = CInt(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyContrast, "10")))
+            Contrast_level.Value = CInt(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyContrast, "10")))
             decodeCmb(cmbPasswordOn, clsINI.INI_LEGGI(fileIni, sezMain, keyMenuPassword, "ND,0"))
             decodeCmb(cmbTempGuasto, clsINI.INI_LEGGI(fileIni, sezMain, keyTempBurn, "ND,0"))
             decodeCmb(cmbTempRis, clsINI.INI_LEGGI(fileIni, sezMain, keyTempTenth, "ND,0"))
@@ -127,19 +127,19 @@ Partial Public Class Procedura_guidata
         btnAvanti.Enabled = False
         btnIndietro.Enabled = True
         ' The timer starts only after nuovaTab has shown state 21.
-        Timer4.Start()
+        tmrTest.Start()
     End Sub
 
     '############# RITORNA DA IN CONNESSIONE
     Public Function sendModbus(ByRef pBar1 As ProgressBar, Optional sh As Boolean = True) As Boolean
         Dim Measurement_word(2) As Integer
-        Dim replay() As Byte
+        Dim reply() As Byte
         Dim reply_word() As Integer
         Dim tmp_speed As String
         Dim tmpParity As System.IO.Ports.Parity
         Try
             ReDim reply_word(-1)
-            ReDim replay(-1)
+            ReDim reply(-1)
             ' Closes any open session so the port reopens with the baud, parity and port chosen
             ' now.
             If (mCom.Serial_isOpen) Then mCom.Serial_Close()
@@ -171,11 +171,11 @@ Partial Public Class Procedura_guidata
             Measurement_word(2) = Lo_E.Value * 100
             Measurement_word(1) = Hi_E.Value * 100
             'mando
-            replay = mRtu.Write_Multiple_Register(2, 3, Measurement_word)
+            reply = mRtu.Write_Multiple_Register(2, 3, Measurement_word)
             pBar1.Value = 20
             ' An empty reply means the write failed. Every block stops at the first failure, so
             ' earlier registers stay written on the meter.
-            If replay.Length = 0 Then
+            If reply.Length = 0 Then
                 sendModbusError(Nothing, sh)
                 Return False
             End If
@@ -188,11 +188,11 @@ Partial Public Class Procedura_guidata
             Measurement_word(1) = cmbFiltro.SelectedIndex * filter.Value * 256 + cmbAllarmeOn1.SelectedIndex * (cmbAllarme1Action.SelectedIndex + 1)
             Measurement_word(2) = cmbAllarme1Rele.SelectedIndex * 256 + cmbAllarme2on.SelectedIndex * (cmbAllarme2action.SelectedIndex + 1)
             Measurement_word(3) = cmbAllarme2rele.SelectedIndex * 256 + cmbUscitaOn.SelectedIndex * (cmbUscitaTipo.SelectedIndex + 1)
-            Measurement_word(4) = cmbTempGuasto.SelectedIndex * 256 + Filter_level.Value
+            Measurement_word(4) = cmbTempGuasto.SelectedIndex * 256 + Contrast_level.Value
             'mando
-            replay = mRtu.Write_Multiple_Register(5, 5, Measurement_word)
+            reply = mRtu.Write_Multiple_Register(5, 5, Measurement_word)
             pBar1.Value = 40
-            If replay.Length = 0 Then
+            If reply.Length = 0 Then
                 sendModbusError(Nothing, sh)
                 Return False
             End If
@@ -201,9 +201,9 @@ Partial Public Class Procedura_guidata
             setLong(Measurement_word, 0, remDP(numAllarme1Soglia.Value, DP.Value)) 'punto 10 - Setpoint 1 HI
             setLong(Measurement_word, 2, remDP(numAllarme1isteresi.Value, DP.Value)) 'punto 12 - Setpoint 2 HI
             'mando
-            replay = mRtu.Write_Multiple_Register(10, 4, Measurement_word)
+            reply = mRtu.Write_Multiple_Register(10, 4, Measurement_word)
             pBar1.Value = 50
-            If replay.Length = 0 Then
+            If reply.Length = 0 Then
                 sendModbusError(Nothing, sh)
                 Return False
             End If
@@ -218,9 +218,9 @@ Partial Public Class Procedura_guidata
             End If
             setLong(Measurement_word, 1, remDP(numAllarme2Soglia.Value, DP.Value)) 'punto 14 - Ora setpoint 3 LO
             setLong(Measurement_word, 3, remDP(numAllarme2isteresi.Value, DP.Value)) 'punto 16 - Ora setpoint 4 LO
-            replay = mRtu.Write_Multiple_Register(14, 5, Measurement_word)
+            reply = mRtu.Write_Multiple_Register(14, 5, Measurement_word)
             pBar1.Value = 60
-            If replay.Length = 0 Then
+            If reply.Length = 0 Then
                 sendModbusError(Nothing, sh)
                 Return False
             End If
@@ -230,9 +230,9 @@ Partial Public Class Procedura_guidata
             ' equal to the loaded range.
             setLong(Measurement_word, 0, remDP(newHI_T_S311A, DP.Value)) 'punto 20 - Trasduttore 2 HI 
             setLong(Measurement_word, 2, remDP(newLO_T_S311A, DP.Value)) 'punto 22 - Trasduttore 2 LO 
-            replay = mRtu.Write_Multiple_Register(20, 4, Measurement_word)
+            reply = mRtu.Write_Multiple_Register(20, 4, Measurement_word)
             pBar1.Value = 70
-            If replay.Length = 0 Then
+            If reply.Length = 0 Then
                 sendModbusError(Nothing, sh)
                 Return False
             End If
@@ -242,18 +242,18 @@ Partial Public Class Procedura_guidata
             ' transducer limits.
             setLong(Measurement_word, 0, Hi_D.Value) 'punto 26 - Display 2 LO
             setLong(Measurement_word, 2, Lo_D.Value)
-            replay = mRtu.Write_Multiple_Register(24, 4, Measurement_word)
+            reply = mRtu.Write_Multiple_Register(24, 4, Measurement_word)
             pBar1.Value = 80
-            If replay.Length = 0 Then
+            If reply.Length = 0 Then
                 sendModbusError(Nothing, sh)
                 Return False
             End If
             '##################################### SUCCESSIVI 2 REGISTRI
             ReDim Measurement_word(1) ' Punto 28 - ora punto 20 - valore di incremento tot
             setLong(Measurement_word, 0, numTotValint.Value)
-            replay = mRtu.Write_Multiple_Register(28, 2, Measurement_word)
+            reply = mRtu.Write_Multiple_Register(28, 2, Measurement_word)
             pBar1.Value = 90
-            If replay.Length = 0 Then
+            If reply.Length = 0 Then
                 sendModbusError(Nothing, sh)
                 Return False
             End If
@@ -264,8 +264,8 @@ Partial Public Class Procedura_guidata
                 ReDim Measurement_word(1) ' Punto 30
                 Measurement_word(0) = numMBaddr.Value * 256 + cmbMBparity.SelectedIndex
                 Measurement_word(1) = cmbMBbaud.SelectedIndex * 256 + numMBdelay.Value
-                replay = mRtu.Write_Multiple_Register(30, 2, Measurement_word)
-                If replay.Length = 0 Then
+                reply = mRtu.Write_Multiple_Register(30, 2, Measurement_word)
+                If reply.Length = 0 Then
                     sendModbusError(Nothing, sh)
                     Return False
                 End If
@@ -273,8 +273,8 @@ Partial Public Class Procedura_guidata
 
             ReDim Measurement_word(0)
             Measurement_word(0) = &HAB ' LOCK
-            replay = mRtu.Write_Multiple_Register(63, 1, Measurement_word)
-            If replay.Length = 0 Then
+            reply = mRtu.Write_Multiple_Register(63, 1, Measurement_word)
+            If reply.Length = 0 Then
                 sendModbusError(Nothing, sh)
                 Return False
             End If
@@ -287,8 +287,8 @@ Partial Public Class Procedura_guidata
             ' index (0 to 3). For example, a read of &H5123 with indexes 1, 0 and 2 gives &H123 +
             ' 32768 + 8192 = &HA123.
             reply_word(0) = reply_word(0) + cmbVisAcc.SelectedIndex * 32768 + cmbResetTot.SelectedIndex * 16384 + cmbFunz.SelectedIndex * 4096
-            replay = mRtu.Write_Multiple_Register(60, 1, reply_word)
-            If replay.Length = 0 Then
+            reply = mRtu.Write_Multiple_Register(60, 1, reply_word)
+            If reply.Length = 0 Then
                 sendModbusError(Nothing, sh)
                 Return False
             End If

@@ -6,9 +6,9 @@ Imports System.IO.Ports
 Partial Public Class Procedura_guidata
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents lblVersione As System.Windows.Forms.Label
     Friend WithEvents txtStato As System.Windows.Forms.TextBox
-    Friend WithEvents Filter_level As EasyS311A.DratefenTrackBar
+    Friend WithEvents Contrast_level As EasyS311A.DratefenTrackBar
     Friend WithEvents TabControl1 As EasyS311A.DratefenTabControl
 
     Dim cult As String 'linguaggio attivo
@@ -151,7 +151,7 @@ Partial Public Class Procedura_guidata
             TabControl1.TabPages.RemoveAt(0)
         Next
 
-        Button2.Enabled = False
+        btnConnessione.Enabled = False
 
         ' The wizard always opens on page 23.
         stato = 23
@@ -168,7 +168,7 @@ Partial Public Class Procedura_guidata
 
         Dim v = System.Reflection.Assembly.GetExecutingAssembly.GetName.Version
         Me.Text = String.Format("Easy S311A {0}.{1}{2}", v.Major, v.Minor, v.Build)
-        Label45.Text = String.Format("VER {0}.{1}{2}", v.Major, v.Minor, v.Build)
+        lblVersione.Text = String.Format("VER {0}.{1}{2}", v.Major, v.Minor, v.Build)
     End Sub
 
     Private Sub cambiaLingua(b As Boolean)
@@ -195,7 +195,7 @@ Partial Public Class Procedura_guidata
 
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Inpt_type.SelectedIndexChanged
+    Private Sub Inpt_type_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Inpt_type.SelectedIndexChanged
 
 
         ' Input indices 0 and 1 preset function 0, and all others preset function 1.
@@ -224,14 +224,14 @@ Partial Public Class Procedura_guidata
 
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_InviaCfg.Click
+    Private Sub Btn_InviaCfg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_InviaCfg.Click
 
 
         If offline Then
 
 
             ' When offline and ricercaOffline returns False, nothing is sent. The wizard jumps to
-            ' the connection page with parity index 0 and baud index 6 preselected, starts Timer2
+            ' the connection page with parity index 0 and baud index 6 preselected, starts tmrPorte
             ' and returns.
             If Not ricercaOffline() Then
 
@@ -246,8 +246,8 @@ Partial Public Class Procedura_guidata
                 cmbModbusBaud.SelectedIndex = 6
 
 
-                Timer2_action()
-                Timer2.Start()
+                aggiornaPorte()
+                tmrPorte.Start()
 
                 Exit Sub
 
@@ -311,7 +311,7 @@ Partial Public Class Procedura_guidata
     End Function
 
 
-    Private Sub Filter_level_Scroll(sender As Object, e As System.EventArgs) Handles Filter_level.Scroll
+    Private Sub Contrast_level_Scroll(sender As Object, e As System.EventArgs) Handles Contrast_level.Scroll
 
 
         setContrasto()
@@ -322,7 +322,7 @@ Partial Public Class Procedura_guidata
         Anteprima_contrasto.Text = Me.exampleDP(CInt(Me.DP.Value))
         ' The red channel is 35 + level*10: level 0 gives 35 and level 22 gives 255. Above 22 the
         ' component passes 255 and Color.FromArgb throws ArgumentException.
-        Anteprima_contrasto.ForeColor = System.Drawing.Color.FromArgb(35 + Filter_level.Value * 10, 0, 0)
+        Anteprima_contrasto.ForeColor = System.Drawing.Color.FromArgb(35 + Contrast_level.Value * 10, 0, 0)
 
     End Sub
 
@@ -659,7 +659,7 @@ Partial Public Class Procedura_guidata
                 ' On failure stato stays 20, so nuovaTab redisplays the connection page.
                 If checkConnected(cmbModbusCom.Items(cmbModbusCom.SelectedIndex), baud, cmbModbusParity.SelectedIndex, CInt(numModbusAddr.Value)) Then
 
-                    Timer2.Stop()
+                    tmrPorte.Stop()
 
                     stato = 15
                     btnAvanti.Enabled = False
@@ -725,10 +725,10 @@ Partial Public Class Procedura_guidata
 
         ElseIf stato = 23 Then
 
-            Button2.Enabled = True
+            btnConnessione.Enabled = True
 
-            ' Leaving the start page disables both navigation buttons. From then on, only Button2
-            ' is enabled here.
+            ' Leaving the start page disables both navigation buttons. From then on, only
+            ' btnConnessione is enabled here.
             stato = 18
             btnAvanti.Enabled = False
             btnIndietro.Enabled = False

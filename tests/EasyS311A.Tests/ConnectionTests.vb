@@ -32,7 +32,7 @@ Public Class ConnectionTests
             w.Press(w.Form.btnRicercaMan)
             Assert.DoesNotContain(Meter.Line, w.UI(Function() w.Form.cmbModbusCom.Items.Cast(Of String).ToArray()))
             Using m As New Meter("--address 3 --model 1 --fw 110 --baud 9600 --parity E")
-                ' Timer2 keeps the port list current.
+                ' tmrPorte keeps the port list current.
                 Threading.Thread.Sleep(2500)
                 w.Act(Sub()
                           w.Form.cmbModbusBaud.SelectedIndex = 3
@@ -65,7 +65,7 @@ Public Class ConnectionTests
             w.Press(w.Form.Btn_InviaCfg)
             Assert.Same(w.Form.TabPage22, w.Page)
             Assert.Equal(6, w.UI(Function() w.Form.cmbModbusBaud.SelectedIndex))
-            w.Press(w.Form.Button2)
+            w.Press(w.Form.btnConnessione)
             Using m As New Meter("--digits 8")
                 w.Press(w.Form.btnOffline)
                 w.Act(Sub() w.Form.cmbOffline.SelectedIndex = 2)

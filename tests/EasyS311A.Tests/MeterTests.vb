@@ -41,7 +41,7 @@ Public Class MeterTests
             Assert.Equal(My.Resources.ReadOk, w.ReadMeter())
             Assert.Equal({1D, 4D, 20D, 1000D, 1000D, 10D, 2D, 6D},
                          w.UI(Function() {CDec(w.Form.Inpt_type.SelectedIndex), w.Form.Lo_E.Value, w.Form.Hi_E.Value, w.Form.Hi_D.Value,
-                                          w.Form.numHI_T.Value, CDec(w.Form.Filter_level.Value), w.Form.numMBaddr.Value, CDec(w.Form.cmbMBbaud.SelectedIndex)}))
+                                          w.Form.numHI_T.Value, CDec(w.Form.Contrast_level.Value), w.Form.numMBaddr.Value, CDec(w.Form.cmbMBbaud.SelectedIndex)}))
             w.Click(w.Form.btnSendS311A)
             Assert.Equal(My.Resources.SendOk, w.Message())
             Assert.Equal("write 2 512 2000 400", Writes(m, 1)(0))
@@ -73,9 +73,9 @@ Public Class MeterTests
             Assert.Equal({"12.25", "345.5", "5.0", "V", "50"},
                          w.UI(Function() {w.Form.txtMisuraIstantanea.Text, w.Form.txtMisuraTot.Text, w.Form.txtUscitaValore.Text,
                                           w.Form.txtUscitaUnitaMisura.Text, CStr(w.Form.pbarUscita.Value)}))
-            w.Press(w.Form.Button2)
+            w.Press(w.Form.btnConnessione)
             Assert.Same(w.Form.TabPage20, w.Page)
-            Assert.False(w.UI(Function() w.Form.Timer4.Enabled))
+            Assert.False(w.UI(Function() w.Form.tmrTest.Enabled))
         End Using
     End Sub
 

@@ -91,7 +91,7 @@ Public Class WizardTests
     Public Sub SwitchesAndPreviewsFollowTheirControls()
         Using w As New Wizard()
             w.NewOffline(0)
-            Dim groups = Function() w.UI(Function() {w.Form.GroupBox23.Enabled, w.Form.GroupBox9.Enabled, w.Form.gboxAl1_3.Enabled,
+            Dim groups = Function() w.UI(Function() {w.Form.gboxFiltro.Enabled, w.Form.gboxVisAcc.Enabled, w.Form.gboxAl1_3.Enabled,
                                                      w.Form.gBoxAl2_4.Enabled, w.Form.gboxUscita1.Enabled, w.Form.gboxModbus.Enabled})
             Assert.Equal({False, True, False, False, False, False}, groups())
             w.Act(Sub()
@@ -109,8 +109,8 @@ Public Class WizardTests
             Assert.Equal("68.1", w.UI(Function() w.Form.Anteprima_gradi.Text))
             ' The contrast preview follows the track bar as it is scrolled.
             w.Act(Sub()
-                      w.Form.Filter_level.Value = 22
-                      GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w.Form.Filter_level, {EventArgs.Empty})
+                      w.Form.Contrast_level.Value = 22
+                      GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w.Form.Contrast_level, {EventArgs.Empty})
                   End Sub)
             Assert.Equal(255, w.UI(Function() w.Form.Anteprima_contrasto.ForeColor.R))
         End Using
@@ -121,7 +121,7 @@ Public Class WizardTests
         Return w.UI(Function()
                         Dim f = w.Form
                         Dim c() As Control = {f.Inpt_type, f.Lo_E, f.Hi_E, f.Lo_D, f.Hi_D, f.DP, f.cmbScaleUnit, f.cmbFiltro, f.filter, f.cmbTempUnit,
-                            f.cmbTempRis, f.cmbTempGuasto, f.Filter_level, f.cmbPasswordOn, f.cmbFunz, f.cmbVisAcc, f.DP_T, f.cmbTotUnit, f.numTotValint,
+                            f.cmbTempRis, f.cmbTempGuasto, f.Contrast_level, f.cmbPasswordOn, f.cmbFunz, f.cmbVisAcc, f.DP_T, f.cmbTotUnit, f.numTotValint,
                             f.cmbResetTot, f.cmbAllarmeOn1, f.cmbAllarme1Action, f.cmbAllarme1Rele, f.numAllarme1Soglia, f.numAllarme1isteresi,
                             f.cmbAllarme2on, f.cmbAllarme2action, f.cmbAllarme2rele, f.numAllarme2Soglia, f.numAllarme2isteresi, f.cmbUscitaOn,
                             f.cmbUscitaTipo, f.numUscitaMin, f.numUscitaMax, f.numLO_T, f.numHI_T, f.cmbMBon, f.numMBaddr, f.cmbMBbaud, f.cmbMBparity, f.numMBdelay}
@@ -138,7 +138,7 @@ Public Class WizardTests
             w.Act(Sub()
                       Dim f = w.Form
                       f.Lo_E.Value = 4.5D : f.DP.Value = 1 : f.cmbScaleUnit.SelectedIndex = 3 : f.cmbFiltro.SelectedIndex = 1 : f.filter.Value = 7
-                      f.cmbTempUnit.SelectedIndex = 1 : f.cmbTempGuasto.SelectedIndex = 1 : f.Filter_level.Value = 5 : f.cmbPasswordOn.SelectedIndex = 0
+                      f.cmbTempUnit.SelectedIndex = 1 : f.cmbTempGuasto.SelectedIndex = 1 : f.Contrast_level.Value = 5 : f.cmbPasswordOn.SelectedIndex = 0
                       f.cmbVisAcc.SelectedIndex = 0 : f.DP_T.Value = 2 : f.cmbResetTot.SelectedIndex = 1
                       f.cmbAllarmeOn1.SelectedIndex = 1 : f.cmbAllarme1Action.SelectedIndex = 1 : f.numAllarme1Soglia.Value = 12.3D : f.numAllarme1isteresi.Value = 0.5D
                       f.cmbAllarme2on.SelectedIndex = 1 : f.cmbAllarme2rele.SelectedIndex = 1 : f.numAllarme2Soglia.Value = -3.5D
@@ -151,7 +151,7 @@ Public Class WizardTests
             w.ChooseFile(file)
             Assert.Equal("On,1", clsINI.INI_LEGGI(file, "S311A", "FILTER", ""))
             w.Act(Sub()
-                      w.Form.Lo_E.Value = 5 : w.Form.numLO_T.Value = 0 : w.Form.cmbMBbaud.SelectedIndex = 6 : w.Form.Filter_level.Value = 10
+                      w.Form.Lo_E.Value = 5 : w.Form.numLO_T.Value = 0 : w.Form.cmbMBbaud.SelectedIndex = 6 : w.Form.Contrast_level.Value = 10
                   End Sub)
             w.Avanti()
             w.Press(w.Form.btnModCfg)
