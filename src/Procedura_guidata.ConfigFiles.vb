@@ -203,7 +203,7 @@ Partial Public Class Procedura_guidata
     ''' throws, and the save stops in the catch.
     ''' </summary>
     Private Function encodeCmb(ByRef c As ComboBox) As String
-        Return CStr(c.Items(c.SelectedIndex)) & "," & String.Format("{0}", c.SelectedIndex)
+        Return c.Items(c.SelectedIndex) & "," & String.Format("{0}", c.SelectedIndex)
     End Function
 
     ''' <summary>

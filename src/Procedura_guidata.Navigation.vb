@@ -340,32 +340,29 @@ Partial Public Class Procedura_guidata
 #End Region
 
     ''' <summary>
-    ''' This formats Hi_D as it would look with v decimals. For example, Hi_D 12345 with v 2 gives
-    ''' "123.45".
+    ''' This formats Hi_D as it would look with ndp decimals. For example, Hi_D 12345 with ndp 2
+    ''' gives "123.45".
     ''' </summary>
-    Private Function exampleDP(ByVal v As Integer) As String
-        Dim ndp As Integer
+    Private Function exampleDP(ByVal ndp As Integer) As String
         Dim hd As Double
         Dim fstr As String
-        ndp = v
         hd = Hi_D.Value / (10 ^ ndp)
         fstr = "{0:0"
         If ndp > 0 Then fstr &= "."
         For i = 1 To ndp
             fstr &= "0"
         Next
-        If ndp > 0 Then fstr &= "}" Else fstr &= "}"
+        fstr &= "}"
         Return String.Format(fstr, hd)
     End Function
 
     ''' <summary>
-    ''' This builds a sample digit string with the point after digit n - v. For example, n 7 and v 2
-    ''' give "12345.67". Model 1 always shows 7 digits.
+    ''' This builds a sample digit string with the point after digit n - ndp. For example, n 7 and
+    ''' ndp 2 give "12345.67". Model 1 always shows 7 digits.
     ''' </summary>
-    Private Function exampleTotDP(ByVal v As Integer) As String
-        Dim ndp, n As Integer
+    Private Function exampleTotDP(ByVal ndp As Integer) As String
+        Dim n As Integer
         Dim s As String
-        ndp = v
         s = ""
         If model = 1 Then
             n = 7
@@ -402,7 +399,6 @@ Partial Public Class Procedura_guidata
     ''' </summary>
     Private Function ricercaOffline() As Boolean
         Dim st() As String
-        st = New String() {}
         st = mCom.Get_Serial()
         ' Port names are sorted as strings and then reversed, so "COM9" is tried before "COM10"
         ' and "COM1".
@@ -537,7 +533,6 @@ Partial Public Class Procedura_guidata
             mRtu.Timeout = 100
             mRtu.Address = addr
             Dim v() As Integer
-            v = New Integer() {}
             v = mRtu.Read_Holding_Registers(0, 2)
             If v.Length = 2 Then
                 If (v(0) \ 256) = &H19 Then

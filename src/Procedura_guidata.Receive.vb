@@ -21,7 +21,7 @@ Partial Public Class Procedura_guidata
             ' chosen now.
             If mCom.Serial_isOpen Then mCom.Serial_Close()
 
-            Dim baud = CType(cmbModbusBaud.Items(cmbModbusBaud.SelectedIndex), String)
+            Dim baud As String = cmbModbusBaud.Items(cmbModbusBaud.SelectedIndex)
             ' The baud item text is cut at its first space, so "9600 x" gives "9600"; an item
             ' without a space throws, and the Catch reports it.
             baud = baud.Substring(0, baud.IndexOf(" "))
@@ -35,13 +35,13 @@ Partial Public Class Procedura_guidata
                 par = Parity.Odd
             End If
 
-            mCom.Serial_Open(CType(cmbModbusCom.Items(cmbModbusCom.SelectedIndex), String), CType(baud, Int32), par, 8, StopBits.One, 300, Handshake.None)
+            mCom.Serial_Open(cmbModbusCom.Items(cmbModbusCom.SelectedIndex), baud, par, 8, StopBits.One, 300, Handshake.None)
             mRtu.Modbus_setSerial(mCom)
             mRtu.nRetry = 3
-            mRtu.Address = CType(numModbusAddr.Value, Integer)
+            mRtu.Address = numModbusAddr.Value
             mRtu.Timeout = 1000
 
-            Dim modData() As Integer = {}
+            Dim modData() As Integer
 
             ' An empty array means the read failed; the read stops at the first failed block, and
             ' fields set by earlier blocks keep their new values.
@@ -88,7 +88,7 @@ Partial Public Class Procedura_guidata
             ' Register 5 holds the decimal point in its high byte and the totalizer decimal point
             ' in its low byte.
             DP.Value = modData(0) \ 256
-            oldDP = Convert.ToInt32(DP.Value)
+            oldDP = DP.Value
             ' Setting cmbTempRis can fire updateTempRis, which for input types above index 2
             ' resets DP to 0 or 1; oldDP keeps the value read from the device.
             If Inpt_type.SelectedIndex > 2 Then
@@ -170,7 +170,7 @@ Partial Public Class Procedura_guidata
             ElseIf db > numAllarme1Soglia.Maximum Then
                 numAllarme1Soglia.Value = numAllarme1Soglia.Maximum
             Else
-                numAllarme1Soglia.Value = CDec(db)
+                numAllarme1Soglia.Value = db
 
             End If
 
@@ -183,7 +183,7 @@ Partial Public Class Procedura_guidata
             ElseIf db > numAllarme1isteresi.Maximum Then
                 numAllarme1isteresi.Value = numAllarme1isteresi.Maximum
             Else
-                numAllarme1isteresi.Value = CDec(db)
+                numAllarme1isteresi.Value = db
             End If
             pBar2.Value = 50
 
@@ -210,7 +210,7 @@ Partial Public Class Procedura_guidata
             ElseIf db > numAllarme2Soglia.Maximum Then
                 numAllarme2Soglia.Value = numAllarme2Soglia.Maximum
             Else
-                numAllarme2Soglia.Value = CDec(db)
+                numAllarme2Soglia.Value = db
             End If
 
             val_long = getLong(modData, 3)
@@ -222,7 +222,7 @@ Partial Public Class Procedura_guidata
             ElseIf db > numAllarme2isteresi.Maximum Then
                 numAllarme2isteresi.Value = numAllarme2isteresi.Maximum
             Else
-                numAllarme2isteresi.Value = CDec(db)
+                numAllarme2isteresi.Value = db
             End If
             pBar2.Value = 60
 
@@ -242,7 +242,7 @@ Partial Public Class Procedura_guidata
             ElseIf db > numHI_T.Maximum Then
                 numHI_T.Value = numHI_T.Maximum
             Else
-                numHI_T.Value = CDec(db)
+                numHI_T.Value = db
             End If
 
             val_long = getLong(modData, 2)
@@ -253,7 +253,7 @@ Partial Public Class Procedura_guidata
             ElseIf db > numLO_T.Maximum Then
                 numLO_T.Value = numLO_T.Maximum
             Else
-                numLO_T.Value = CDec(db)
+                numLO_T.Value = db
             End If
 
             ' The stored copies are taken from the clamped controls, not the raw device values,
@@ -458,7 +458,7 @@ Partial Public Class Procedura_guidata
             If newv > numTotValint.Maximum Or newv < numTotValint.Minimum Then
                 Return -1
             End If
-            Return CInt(newv)
+            Return newv
 
         Catch ex As Exception
             Return -1

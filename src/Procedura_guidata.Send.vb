@@ -51,9 +51,9 @@ Partial Public Class Procedura_guidata
             ' Value is outside Minimum/Maximum, which aborts the rest of the load and leaves the
             ' earlier controls filled.
             setLimits()
-            DP.Value = CDec(clsINI.INI_LEGGI(fileIni, sezMain, keyMisDP, "0"))
+            DP.Value = clsINI.INI_LEGGI(fileIni, sezMain, keyMisDP, "0")
             ' Records the decimal point count as loaded from the file.
-            oldDP = CInt(DP.Value)
+            oldDP = DP.Value
             If DP.Value = 0 Then
                 cmbTempRis.SelectedIndex = 0
             Else
@@ -66,47 +66,47 @@ Partial Public Class Procedura_guidata
             ' Called after the alarm 1 combos and before its threshold and hysteresis, for the
             ' same reason as setLimits.
             setStato10()
-            numAllarme1Soglia.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyAlarm1Th, "0")))
-            numAllarme1isteresi.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyAlarm1Hy, "0")))
+            numAllarme1Soglia.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyAlarm1Th, "0"))
+            numAllarme1isteresi.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyAlarm1Hy, "0"))
             decodeCmb(cmbAllarme2on, clsINI.INI_LEGGI(fileIni, sezMain, keyAlarm2On, "ND,0"))
             decodeCmb(cmbAllarme2action, clsINI.INI_LEGGI(fileIni, sezMain, keyAlarm2Mode, "ND,0"))
             decodeCmb(cmbAllarme2rele, clsINI.INI_LEGGI(fileIni, sezMain, keyAlarm2Rele, "ND,0"))
             setStato11()
-            numAllarme2Soglia.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyAlarm2Th, "0")))
-            numAllarme2isteresi.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyAlarm2Hy, "0")))
+            numAllarme2Soglia.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyAlarm2Th, "0"))
+            numAllarme2isteresi.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyAlarm2Hy, "0"))
             decodeCmb(cmbVisAcc, clsINI.INI_LEGGI(fileIni, sezMain, keyDisplayTot, "ND,0"))
             decodeCmb(cmbMBon, clsINI.INI_LEGGI(fileIni, sezMain, keyMBon, "ND,0"))
             decodeCmb(cmbMBbaud, clsINI.INI_LEGGI(fileIni, sezMain, keyMBbaud, "ND,0"))
             decodeCmb(cmbMBparity, clsINI.INI_LEGGI(fileIni, sezMain, keyMBparity, "ND,0"))
-            numMBaddr.Value = CDec(clsINI.INI_LEGGI(fileIni, sezMain, keyMBaddr, "1"))
-            numMBdelay.Value = CDec(clsINI.INI_LEGGI(fileIni, sezMain, keyMBdelay, "0"))
+            numMBaddr.Value = clsINI.INI_LEGGI(fileIni, sezMain, keyMBaddr, "1")
+            numMBdelay.Value = clsINI.INI_LEGGI(fileIni, sezMain, keyMBdelay, "0")
             decodeCmb(cmbUscitaOn, clsINI.INI_LEGGI(fileIni, sezMain, keyOutputOn, "ND,0"))
             decodeCmb(cmbUscitaTipo, clsINI.INI_LEGGI(fileIni, sezMain, keyOutputType, "ND,0"))
             setStato12()
-            numUscitaMin.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyOutputLow, "0")))
-            numUscitaMax.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyOutputHigh, "0")))
-            Me.LO_T_S311A = CDbl(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyOutputLo_T, "0")))
-            Me.HI_T_S311A = CDbl(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyOutputHi_T, "1000")))
-            numLO_T.Value = CDec(LO_T_S311A)
-            numHI_T.Value = CDec(HI_T_S311A)
+            numUscitaMin.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyOutputLow, "0"))
+            numUscitaMax.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyOutputHigh, "0"))
+            Me.LO_T_S311A = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyOutputLo_T, "0"))
+            Me.HI_T_S311A = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyOutputHi_T, "1000"))
+            numLO_T.Value = LO_T_S311A
+            numHI_T.Value = HI_T_S311A
             ' Resets the pending transducer range to the loaded one, so a following send writes
             ' these values.
             newLO_T_S311A = LO_T_S311A
             newHI_T_S311A = HI_T_S311A
-            DP_T.Value = CDec(clsINI.INI_LEGGI(fileIni, sezMain, keyTotDP, "0"))
+            DP_T.Value = clsINI.INI_LEGGI(fileIni, sezMain, keyTotDP, "0")
             decodeCmb(cmbResetTot, clsINI.INI_LEGGI(fileIni, sezMain, keyTotReset, "ND,0"))
-            numTotValint.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyTotValint, "0")))
+            numTotValint.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyTotValint, "0"))
             decodeCmb(cmbFunz, clsINI.INI_LEGGI(fileIni, sezMain, keyOperatingMode, "ND,0"))
-            Contrast_level.Value = CInt(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyContrast, "10")))
+            Contrast_level.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyContrast, "10"))
             decodeCmb(cmbPasswordOn, clsINI.INI_LEGGI(fileIni, sezMain, keyMenuPassword, "ND,0"))
             decodeCmb(cmbTempGuasto, clsINI.INI_LEGGI(fileIni, sezMain, keyTempBurn, "ND,0"))
             decodeCmb(cmbTempRis, clsINI.INI_LEGGI(fileIni, sezMain, keyTempTenth, "ND,0"))
             decodeCmb(cmbFiltro, clsINI.INI_LEGGI(fileIni, sezMain, keyFilterOn, "ND,0"))
-            filter.Value = CInt(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyFilterValue, "10")))
-            Lo_E.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyMisLoE, "0")))
-            Hi_E.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyMisHiE, "0")))
-            Lo_D.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyMisLoD, "0")))
-            Hi_D.Value = CDec(fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyMisHiD, "0")))
+            filter.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyFilterValue, "10"))
+            Lo_E.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyMisLoE, "0"))
+            Hi_E.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyMisHiE, "0"))
+            Lo_D.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyMisLoD, "0"))
+            Hi_D.Value = fromValueStr(clsINI.INI_LEGGI(fileIni, sezMain, keyMisHiD, "0"))
             decodeCmb(cmbScaleUnit, clsINI.INI_LEGGI(fileIni, sezMain, keyMisScale, "ND,0"))
             decodeCmb(cmbTotUnit, clsINI.INI_LEGGI(fileIni, sezMain, keyTotScale, "ND,0"))
         Catch ex As Exception
@@ -138,8 +138,6 @@ Partial Public Class Procedura_guidata
         Dim tmp_speed As String
         Dim tmpParity As System.IO.Ports.Parity
         Try
-            ReDim reply_word(-1)
-            ReDim reply(-1)
             ' Closes any open session so the port reopens with the baud, parity and port chosen
             ' now.
             If (mCom.Serial_isOpen) Then mCom.Serial_Close()

@@ -294,20 +294,16 @@ Partial Public Class Procedura_guidata
     End Sub
 
     Function Right_Shift(ByVal valore As UInt32, ByVal nr_bit As Integer) As UInt32
-        Dim ris As UInt32
         ' Integer division by 2^nr_bit, the same as a logical right shift. For example, 1000
         ' shifted by 3 gives 125.
-        ris = valore \ CInt(2 ^ (nr_bit))
-        Right_Shift = ris
+        Return valore \ CInt(2 ^ (nr_bit))
     End Function
 
     Function Left_Shift(ByVal valore As UInt32, ByVal nr_bit As Integer) As UInt32
-        Dim ris As UInt32
         ' The product is computed as Double and converted back to UInt32. Unlike the << operator,
         ' bits pushed past 32 do not drop off: a result above UInt32.MaxValue throws
         ' OverflowException.
-        ris = valore * 2 ^ (nr_bit)
-        Left_Shift = ris
+        Return valore * 2 ^ (nr_bit)
     End Function
 
 
@@ -319,7 +315,7 @@ Partial Public Class Procedura_guidata
 
     Private Sub setContrasto()
 
-        Anteprima_contrasto.Text = Me.exampleDP(CInt(Me.DP.Value))
+        Anteprima_contrasto.Text = Me.exampleDP(Me.DP.Value)
         ' The red channel is 35 + level*10: level 0 gives 35 and level 22 gives 255. Above 22 the
         ' component passes 255 and Color.FromArgb throws ArgumentException.
         Anteprima_contrasto.ForeColor = System.Drawing.Color.FromArgb(35 + Contrast_level.Value * 10, 0, 0)
@@ -546,7 +542,7 @@ Partial Public Class Procedura_guidata
         ElseIf stato = 2 Then
 
             stato = 3
-            Me.txtExDp.Text = Me.exampleDP(CInt(Me.DP.Value))
+            Me.txtExDp.Text = Me.exampleDP(Me.DP.Value)
 
 
         ElseIf stato = 3 Then
@@ -600,8 +596,8 @@ Partial Public Class Procedura_guidata
             If Me.cmbFunz.SelectedIndex = 0 Or Me.cmbFunz.SelectedIndex = 2 Then
                 stato = 9
                 Me.txtTotMisDP.Text = String.Format("{0}", cmbScaleUnit.Items(cmbScaleUnit.SelectedIndex))
-                Me.txtTotMisPreview.Text = exampleDP(CInt(Me.DP.Value))
-                Me.txtTotPreview.Text = exampleTotDP(CInt(Me.DP_T.Value))
+                Me.txtTotMisPreview.Text = exampleDP(Me.DP.Value)
+                Me.txtTotPreview.Text = exampleTotDP(Me.DP_T.Value)
 
 
             Else
@@ -657,7 +653,7 @@ Partial Public Class Procedura_guidata
 
 
                 ' On failure stato stays 20, so nuovaTab redisplays the connection page.
-                If checkConnected(cmbModbusCom.Items(cmbModbusCom.SelectedIndex), baud, cmbModbusParity.SelectedIndex, CInt(numModbusAddr.Value)) Then
+                If checkConnected(cmbModbusCom.Items(cmbModbusCom.SelectedIndex), baud, cmbModbusParity.SelectedIndex, numModbusAddr.Value) Then
 
                     tmrPorte.Stop()
 
@@ -879,56 +875,56 @@ Partial Public Class Procedura_guidata
                 ' On the scaled path each alarm bound is the display limit divided by 10^DP. With
                 ' DP = 2 on a 4-digit display the range is -19.99 to 99.99 in steps of 0.01.
                 ' Threshold and hysteresis always share the same range.
-                Me.numAllarme1Soglia.Minimum = addDP(-1999, CInt(Me.DP.Value))
-                Me.numAllarme1Soglia.Maximum = addDP(9999, CInt(Me.DP.Value))
-                Me.numAllarme1Soglia.DecimalPlaces = CInt(Me.DP.Value)
+                Me.numAllarme1Soglia.Minimum = addDP(-1999, Me.DP.Value)
+                Me.numAllarme1Soglia.Maximum = addDP(9999, Me.DP.Value)
+                Me.numAllarme1Soglia.DecimalPlaces = Me.DP.Value
                 Me.numAllarme1Soglia.Increment = 1 / (10 ^ (Me.DP.Value))
 
 
-                Me.numAllarme1isteresi.Minimum = addDP(-1999, CInt(Me.DP.Value))
-                Me.numAllarme1isteresi.Maximum = addDP(9999, CInt(Me.DP.Value))
-                Me.numAllarme1isteresi.DecimalPlaces = CInt(Me.DP.Value)
+                Me.numAllarme1isteresi.Minimum = addDP(-1999, Me.DP.Value)
+                Me.numAllarme1isteresi.Maximum = addDP(9999, Me.DP.Value)
+                Me.numAllarme1isteresi.DecimalPlaces = Me.DP.Value
                 Me.numAllarme1isteresi.Increment = 1 / (10 ^ (Me.DP.Value))
 
 
 
             ElseIf ncifre = 4 Then
 
-                Me.numAllarme1Soglia.Minimum = addDP(-1999, CInt(Me.DP.Value))
-                Me.numAllarme1Soglia.Maximum = addDP(9999, CInt(Me.DP.Value))
-                Me.numAllarme1Soglia.DecimalPlaces = CInt(Me.DP.Value)
+                Me.numAllarme1Soglia.Minimum = addDP(-1999, Me.DP.Value)
+                Me.numAllarme1Soglia.Maximum = addDP(9999, Me.DP.Value)
+                Me.numAllarme1Soglia.DecimalPlaces = Me.DP.Value
                 Me.numAllarme1Soglia.Increment = 1 / (10 ^ (Me.DP.Value))
 
 
-                Me.numAllarme1isteresi.Minimum = addDP(-1999, CInt(Me.DP.Value))
-                Me.numAllarme1isteresi.Maximum = addDP(9999, CInt(Me.DP.Value))
-                Me.numAllarme1isteresi.DecimalPlaces = CInt(Me.DP.Value)
+                Me.numAllarme1isteresi.Minimum = addDP(-1999, Me.DP.Value)
+                Me.numAllarme1isteresi.Maximum = addDP(9999, Me.DP.Value)
+                Me.numAllarme1isteresi.DecimalPlaces = Me.DP.Value
                 Me.numAllarme1isteresi.Increment = 1 / (10 ^ (Me.DP.Value))
 
             ElseIf ncifre = 6 Then
 
-                Me.numAllarme1Soglia.Minimum = addDP(-199999, CInt(Me.DP.Value))
-                Me.numAllarme1Soglia.Maximum = addDP(999999, CInt(Me.DP.Value))
-                Me.numAllarme1Soglia.DecimalPlaces = CInt(Me.DP.Value)
+                Me.numAllarme1Soglia.Minimum = addDP(-199999, Me.DP.Value)
+                Me.numAllarme1Soglia.Maximum = addDP(999999, Me.DP.Value)
+                Me.numAllarme1Soglia.DecimalPlaces = Me.DP.Value
                 Me.numAllarme1Soglia.Increment = 1 / (10 ^ (Me.DP.Value))
 
 
-                Me.numAllarme1isteresi.Minimum = addDP(-199999, CInt(Me.DP.Value))
-                Me.numAllarme1isteresi.Maximum = addDP(999999, CInt(Me.DP.Value))
-                Me.numAllarme1isteresi.DecimalPlaces = CInt(Me.DP.Value)
+                Me.numAllarme1isteresi.Minimum = addDP(-199999, Me.DP.Value)
+                Me.numAllarme1isteresi.Maximum = addDP(999999, Me.DP.Value)
+                Me.numAllarme1isteresi.DecimalPlaces = Me.DP.Value
                 Me.numAllarme1isteresi.Increment = 1 / (10 ^ (Me.DP.Value))
 
             Else
 
-                Me.numAllarme1Soglia.Minimum = addDP(-19999999, CInt(Me.DP.Value))
-                Me.numAllarme1Soglia.Maximum = addDP(99999999, CInt(Me.DP.Value))
-                Me.numAllarme1Soglia.DecimalPlaces = CInt(Me.DP.Value)
+                Me.numAllarme1Soglia.Minimum = addDP(-19999999, Me.DP.Value)
+                Me.numAllarme1Soglia.Maximum = addDP(99999999, Me.DP.Value)
+                Me.numAllarme1Soglia.DecimalPlaces = Me.DP.Value
                 Me.numAllarme1Soglia.Increment = 1 / (10 ^ (Me.DP.Value))
 
 
-                Me.numAllarme1isteresi.Minimum = addDP(-19999999, CInt(Me.DP.Value))
-                Me.numAllarme1isteresi.Maximum = addDP(99999999, CInt(Me.DP.Value))
-                Me.numAllarme1isteresi.DecimalPlaces = CInt(Me.DP.Value)
+                Me.numAllarme1isteresi.Minimum = addDP(-19999999, Me.DP.Value)
+                Me.numAllarme1isteresi.Maximum = addDP(99999999, Me.DP.Value)
+                Me.numAllarme1isteresi.DecimalPlaces = Me.DP.Value
                 Me.numAllarme1isteresi.Increment = 1 / (10 ^ (Me.DP.Value))
 
 
